@@ -23,6 +23,7 @@ Partial Public Class PPArm
 
     Public Sub New()
         InitializeComponent()
+        mSystemName = Me.Name
         ' Creates the window handle now, so InvokeRequired and Invoke on this form's controls work
         ' before the form is shown.
         If Not Me.IsHandleCreated Then
@@ -70,7 +71,7 @@ Partial Public Class PPArm
         ShowMessageString(My.Resources.Cmd_MsgString_S622, "aaa_Go_Space")
         ' Refuses to move unless the system is ready. It holds Busy while the head goes to the
         ' space position, and the use counters are reset only after that move.
-        If Not IsSystemReady() Then ShowMessageString(My.Resources.Err_MsgString_E742, "aaa_Go_Space") : Exit Sub
+        If Not IsSystemReady(False) Then ShowMessageString(My.Resources.Err_MsgString_E742, "aaa_Go_Space") : Exit Sub
         aaRd_Status_System_Ready = e_SystemStatus.Busy
         mPPTable.SUB_PPArmGoSpace(WorkHead)
         ' Head 1 is selected only by 0; any other value is treated as head 2.
@@ -195,7 +196,7 @@ Partial Public Class PPArm
     End Function
 
     Public Function aaa_CheckHomeFinishSystemReady() As Boolean
-        Return IsSystemReady()
+        Return IsSystemReady(False)
     End Function
 
     Public Sub aaa_CheckPickPlaceReady(ByRef Status As Boolean)
@@ -415,7 +416,7 @@ Partial Public Class PPArm
         If alarm <> "" Then ShowMessageString(alarm & " " & WorkHead.ToString & My.Resources.Cmd_MsgString_S623, "aaa_GiveUpDie")
         ' The alarm above is shown even when the system is not ready. In that case Status is False
         ' and nothing moves.
-        If Not IsSystemReady() Then Status = False : Exit Sub
+        If Not IsSystemReady(False) Then Status = False : Exit Sub
         aaRd_Status_System_Ready = e_SystemStatus.Busy
         ' Both flow latches are closed before the trash move, whichever head is discarding.
         aaa_AllFlowLatchClose()
@@ -454,12 +455,12 @@ Partial Public Class PPArm
     End Sub
 
     ''' <summary>
-    ''' Also handles PPGoSpaceEvent from the flow form. If the system is not ready it returns
+    ''' Also handles PPGoSpace from the flow form. If the system is not ready it returns
     ''' without any error message.
     ''' </summary>
-    Public Sub aaa_Go_Space(ByVal WorkHead As Integer) Handles mfrmADFlow.PPGoSpaceEvent
+    Public Sub aaa_Go_Space(ByVal WorkHead As Integer) Handles mfrmADFlow.PPGoSpace
         ShowMessageString(My.Resources.Cmd_MsgString_S622, "aaa_Go_Space")
-        If Not IsSystemReady() Then Exit Sub
+        If Not IsSystemReady(False) Then Exit Sub
         aaRd_Status_System_Ready = e_SystemStatus.Busy
         mPPTable.SUB_PPArmGoSpace(WorkHead)
         aaRd_Status_System_Ready = e_SystemStatus.Ready
@@ -499,6 +500,8 @@ Partial Public Class PPArm
             .Door2 = Hardware.Sen.DoorOpen2
             .Door3 = Hardware.Sen.DoorOpen3
             .Door4 = Hardware.Sen.DoorOpen4
+            .WaferCCD = Hardware.Cam.WaferCCD
+            .BinCCD = Hardware.Cam.BinCCD
         End With
 
         ' The flow form needs its port, latch, compare and input IO, and its timer, before its

@@ -752,13 +752,13 @@ Partial Public Class PPArm
     Private Sub PPParameter_NeedleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _PPParameter.NeedleChangedEvent
         ' Re-raises the parameter object's event from this form with the original sender and
         ' arguments.
-        RaiseEvent NeedleChanged(sender, e)
+        RaiseEvent NeedleChangedEvent(sender, e)
     End Sub
     Private Sub PPParameter_PP1CupChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _PPParameter.PP1CupChangedEvent
-        RaiseEvent PP1CupChanged(sender, e)
+        RaiseEvent PP1CupChangedEvent(sender, e)
     End Sub
     Private Sub PPParameter_PP2CupChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _PPParameter.PP2CupChangedEvent
-        RaiseEvent PP2CupChanged(sender, e)
+        RaiseEvent PP2CupChangedEvent(sender, e)
     End Sub
 #End Region
 

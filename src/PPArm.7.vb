@@ -28,8 +28,6 @@ Partial Public Class PPArm : Inherits System.Windows.Forms.Form
     ''' Head, offset pitch, total time in seconds and stop delay in milliseconds, in that order.
     ''' </summary>
     Private Delegate Sub PPArmVibrationDelegate(ByVal WorkHead As e_PPArmHeadNum, ByVal OffsetPitch As Double, ByVal TotalTimeSec As Integer, ByVal StopDelayTimeMs As Integer)
-    Private Delegate Sub SetChangeCupButtonColorDelegate(ByVal Color As Color)
-    Private Delegate Sub SetChangeNeedleButtonColorDelegate(ByVal Color As Color)
     Private Delegate Sub ClearMessageStringDelegate()
     Private Delegate Function GetErrorMessageDelegate() As String
     Private Delegate Sub ShowMessageStringDelegate(ByVal MessageName As String, ByVal FunctionName As String)

@@ -143,7 +143,7 @@ Partial Public Class PPArm
     ''' <summary>
     ''' Dim at class level declares a Private field.
     ''' </summary>
-    Dim mPPArmVibrationDelegate As PPArmVibrationDelegate
+    Dim mPPArmVibrationDelegate As New PPArmVibrationDelegate(AddressOf PPArmVibration)
     ''' <summary>
     ''' When this holds a BeginInvoke result, EndInvoke must be called with it on the delegate
     ''' instance that started the call. Otherwise that call's return value and exception are never
@@ -172,8 +172,8 @@ Partial Public Class PPArm
     ''' therefore go to whichever delegate started the pending call, and a second BeginInvoke
     ''' overwrites the earlier result.
     ''' </summary>
-    Private mPickPlaceLoopST600Delegate As PickPlaceLoopDelegate
-    Private mPickPlaceLoopDelegate As PickPlaceLoopDelegate
+    Private mPickPlaceLoopST600Delegate As New PickPlaceLoopDelegate(AddressOf PickPlaceLoopST600)
+    Private mPickPlaceLoopDelegate As New PickPlaceLoopDelegate(AddressOf PickPlaceLoop)
     Private mPickPlaceLoopAsyncResult As IAsyncResult
 #End Region
 #Region "PPArm_CallHome"

@@ -193,7 +193,7 @@ Partial Public Class UserPPAlignment
             Case ShareVariable.e_MachineModel.ZSM1T
                 ' On this model the heads can swap roles. When the current pick head is not PP1,
                 ' PPZ2 is shown as the pick position and PPZ1 as the place position.
-                If mPickSystem.HeadId <> PPparameter.PPClass.ePPArm.PP1 Then
+                If mPickSystem.HeadId <> Global.PPparameter.PPClass.ePPArm.PP1 Then
                     val = PParmhardware.PPZ2.CommandPosition
                     Me.labPickPos.Text = Format("0000", val)
                     val = PParmhardware.PPZ1.CommandPosition

@@ -19,11 +19,6 @@ Imports IODriver
 Partial Public Class UserPPAlignment
     Inherits System.Windows.Forms.UserControl
 
-    Public WriteOnly Property PPparameter() As Global.PPparameter.frmPPparameter
-        Set(ByVal value As Global.PPparameter.frmPPparameter)
-            _PPparameter = value
-        End Set
-    End Property
 
     ''' <summary>
     ''' Holds the axes, sensors, vacuum cylinders and taught positions of one pick head. HeadId
