@@ -317,7 +317,6 @@ Partial Class PPArm
         Me.btnPP_Pick.TabIndex = 7
         Me.btnPP_Pick.Text = "PP_Cmd_Pick"
         Me.btnPP_Pick.UseVisualStyleBackColor = True
-        Me.btnPP_Pick.Visible = False
         '
         'btnPP_Place
         '
@@ -328,7 +327,6 @@ Partial Class PPArm
         Me.btnPP_Place.TabIndex = 2
         Me.btnPP_Place.Text = "PP_Cmd_Place"
         Me.btnPP_Place.UseVisualStyleBackColor = True
-        Me.btnPP_Place.Visible = False
         '
         'GroupBox7
         '
@@ -373,7 +371,6 @@ Partial Class PPArm
         Me.btnPP_PickPlace.TabIndex = 1
         Me.btnPP_PickPlace.Text = "PP_Cmd_Pick_n_place"
         Me.btnPP_PickPlace.UseVisualStyleBackColor = True
-        Me.btnPP_PickPlace.Visible = False
         '
         'GroupBox2
         '

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports IODriver
 Imports TopShareClass
 
@@ -34,11 +33,6 @@ Public Class WindowTests
         Arm.Show(0)
         Arm.btnPP_Home.PerformClick()
         Assert.True(Arm.aaRd_Status_System_Home)
-    End Sub
-
-    ''' <summary>Pick, Place and Pick &amp; place are hidden in the designer (Visible = False): raise their Click as a click does.</summary>
-    Private Shared Sub ClickHidden(Button As Button)
-        GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button, {EventArgs.Empty})
     End Sub
 
     ''' <summary>Runs Modal; each form of type T it opens gets Action (from a timer on this thread) and is then closed, which ends Modal. Returns how many opened.</summary>
@@ -115,7 +109,7 @@ Public Class WindowTests
         Arm.aaa_FlowUpdateReadSetValue(e_PPArmHeadNum.PP2, 2000)
         Array.Clear(Board.Threshold, 0, Board.Threshold.Length)
         Dim Use = Arm.aaRd_PPParameter.aaRd_MachineUseFrequency
-        ClickHidden(Arm.btnPP_Pick)
+        Arm.btnPP_Pick.PerformClick()
         Assert.Equal(Pos.PP1Pos.XPickDie, Hw.Axis.PPX.CommandPosition)
         Assert.Contains(Pos.PP1Pos.ZPickDie, Hw.Axis.PPZ1.Moves)
         Assert.Contains(Pos.NZGoUpPos, Hw.Axis.NeedleZ.Moves)
@@ -126,7 +120,7 @@ Public Class WindowTests
         Assert.Equal(1, Arm.aaWt_frmMachineReport.PP1UseCount)
 
         Arm.RadioButton1.Checked = True
-        ClickHidden(Arm.btnPP_Pick)
+        Arm.btnPP_Pick.PerformClick()
         Assert.Equal(Pos.PP2Pos.XPickDie, Hw.Axis.PPX.CommandPosition)
         Assert.Contains(Pos.PP2Pos.ZPickDie, Hw.Axis.PPZ2.Moves)
         Assert.Equal({1, 1, 2}, {Use.PP1PickUseTimes, Use.PP2PickUseTimes, Use.NeedleUseTimes})
@@ -137,7 +131,7 @@ Public Class WindowTests
     <Fact>
     Public Sub PlaceTurnsThisHeadToPlaceAndLiftsIt()
         ShowHomed()
-        ClickHidden(Arm.btnPP_Place)
+        Arm.btnPP_Place.PerformClick()
         Assert.Equal(Pos.PP2Pos.XPickDie, Hw.Axis.PPX.CommandPosition)
         Assert.Contains(Pos.PP1Pos.ZPlaceDie, Hw.Axis.PPZ1.Moves)
         Assert.Equal(Pos.PP1Pos.ZgoUpPos, Hw.Axis.PPZ1.CommandPosition)
@@ -148,7 +142,7 @@ Public Class WindowTests
         ShowHomed()
         Hw.Sen.PPZ2FlowSensor.State = e_ActNorMode.Active
         Arm.aaWt_AutoRun_WaittingTime.CycleTime = -1
-        ClickHidden(Arm.btnPP_PickPlace)
+        Arm.btnPP_PickPlace.PerformClick()
         Assert.Equal({Pos.PP1Pos.ZPickDie, Pos.PP1Pos.ZgoUpPos, 0, Pos.PP1Pos.ZPlaceDie, Pos.PP1Pos.ZgoUpPos}, Hw.Axis.PPZ1.Moves)
         Assert.Equal({Pos.PP1Pos.XPickDie, Pos.PP2Pos.XPickDie}, Hw.Axis.PPX.Moves)
         Assert.True(Arm.aaWt_AutoRun_WaittingTime.CycleTime >= 0)
@@ -310,7 +304,7 @@ Public Class WindowTests
     <Fact>
     Public Sub RefusalsBeforeHomeUnderEmergencyStopAndWithEmoOn()
         Arm.Show(0)
-        ClickHidden(Arm.btnPP_Pick)
+        Arm.btnPP_Pick.PerformClick()
         Assert.StartsWith("[E601]", Arm.aaWt_PPArmMessage.Text)
         Assert.Equal({Arm.aaWt_PPArmMessage.Text}, Boxes)
         Assert.Empty(Hw.Axis.PPX.Moves.Concat(Hw.Axis.PPZ1.Moves).Concat(Hw.Axis.NeedleZ.Moves))
