@@ -218,11 +218,11 @@ Partial Public Class UserPPAlignment
   End Sub
 
   Private Sub btnPlaceHead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlaceHead.Click
-    ' The head that picks decides which Z axis each system gets: on the PPArm model PP2 picks with
-    ' PPZ2, and on the other listed models PP2 picks with PPZ1. A model not listed here keeps
-    ' whatever Z axes the last head selection assigned.
+    ' The head that picks decides which Z axis each system gets: on the PA and PPArm models PP2
+    ' picks with PPZ2, and on the other listed models PP2 picks with PPZ1. A model not listed here
+    ' keeps whatever Z axes the last head selection assigned.
     Select Case UserPath.MachineInfo.MachineModel
-      Case e_MachineModel.PPArm
+      Case e_MachineModel.PA, e_MachineModel.PPArm
         mPickSystem.PickZ = PParmhardware.PPZ2
         mPlaceSystem.PlaceZ = PParmhardware.PPZ1
 
