@@ -109,8 +109,7 @@ Partial Public Class UserPPAlignment
             If PlacePos IsNot Nothing Then
                 Form.Controls.SetControlDisabled()
                 PlaceZ.StartGoAbs_n_Wait(PlacePos.ZgoUpPos)
-                ' The label shows 0 at the up position rather than the value of ZgoUpPos.
-                labPlacePos.Text = "0"
+                labPlacePos.Text = (PlacePos.ZgoUpPos).ToString
                 Form.Controls.SetControlEnabled()
             Else
                 MessageBox.Msgbox.ShowDialog(My.Resources.ClickPP1OrPP2First, e_Style.Information, e_Graphic.None, "")
@@ -120,10 +119,9 @@ Partial Public Class UserPPAlignment
         Private Sub btnPlaceMeasure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlaceMeasure.Click
             Dim tmpPosOk As Boolean = True
             If OffsetdataisCorrect = True Then
-                ' Maps the head id to the argument that Calib_PlaceHeight expects: HeadId 0 passes
-                ' 1, and HeadId 1 passes 0. Nothing is measured and no message appears unless
-                ' OffsetdataisCorrect has been set.
-                mPPTable.Calib_PlaceHeight(1 - HeadId, True, False, tmpPosOk)
+                ' Calib_PlaceHeight takes the place head itself. Nothing is measured and no message
+                ' appears unless OffsetdataisCorrect has been set.
+                mPPTable.Calib_PlaceHeight(HeadId, True, False, tmpPosOk)
             End If
         End Sub
 
