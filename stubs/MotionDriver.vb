@@ -98,8 +98,6 @@ Namespace MotionDriver
     End Class
 
     Public Class Motor
-        Private mSpeed As MotionSpeedParameter
-
         Public Sub New(AxisName As String)
             Me.AxisName = AxisName
             Parameters = New MotorParameters(AxisName)
@@ -112,8 +110,6 @@ Namespace MotionDriver
         Public Property IsGoHomeReady As e_MotorHomeStatus = e_MotorHomeStatus.NoReady
         Public Property IsGoHomeBusy As Boolean
         Public Property HomeErrorCode As Integer
-        ''' <summary>Set to make homing end in ReadyError with this code.</summary>
-        Public Property HomeFailCode As Integer
         Public Property IsServoOn As Boolean
         Public ReadOnly Property GetMotorStatus As New MotorStatus
         ''' <summary>Every position the axis was commanded to, in order.</summary>
@@ -124,11 +120,6 @@ Namespace MotionDriver
         End Function
 
         Public Sub GoHome()
-            If HomeFailCode <> 0 Then
-                HomeErrorCode = HomeFailCode
-                IsGoHomeReady = e_MotorHomeStatus.ReadyError
-                Return
-            End If
             CommandPosition = Parameters.RunScalePosition.HomePosition
             FeedbackPosition = CommandPosition
             HomeErrorCode = 0
@@ -155,8 +146,8 @@ Namespace MotionDriver
             Return Parameters.RunSpeeds.Items(Index)
         End Function
 
+        ''' <summary>Changes the speed of the move in progress; moves here end at once, so there is none.</summary>
         Public Sub RunVelChange(Vel As Double, Acc As Double)
-            mSpeed = New MotionSpeedParameter With {.Max_Vel = Vel, .Tacc = Acc}
         End Sub
 
         Public Function StartGoAbs(Position As Double, SpeedIndex As Integer) As e_MotorReturnStatus
@@ -168,7 +159,6 @@ Namespace MotionDriver
             If IsGoHomeReady <> e_MotorHomeStatus.Complete Then Return e_MotorReturnStatus.RunError_NoHome
             If Position > Parameters.RunScalePosition.MaxPosition Then Return e_MotorReturnStatus.RunError_OverMaxValue
             If Position < Parameters.RunScalePosition.MinPosition Then Return e_MotorReturnStatus.RunError_LessMinValue
-            mSpeed = Speed
             CommandPosition = Position
             FeedbackPosition = Position
             SyncLock Moves
