@@ -15,8 +15,6 @@ Namespace ShareVariable
         VT_S1
         VT_S2
         DE100
-        ST600
-        Model_ST600 = ST600
         PPArm
         PrecitionPlace
         PPArmSort
@@ -45,6 +43,9 @@ Namespace ShareVariable
         TI_636
         H201_391_FAST_HEAD_ON_TH202
         TI_653
+        ' The arm's code reads PA and ST600 as one model (the ST600's loops and PPX home run under PA).
+        ST600 = PA
+        Model_ST600 = PA
     End Enum
 
     ''' <summary>

@@ -59,6 +59,17 @@ Public Class ApiTests
         Return Started
     End Function
 
+    ''' <summary>A loop cycle in which Head picks while the other head places the die it holds: the Z axes
+    ''' that got the pick height and the place height, in that order.</summary>
+    Private Shared Function PickAndPlaceAxes(Arm As PPArm.PPArm, Hw As HardwareInitialize.Hardware, Head As e_PPArmHeadNum) As String()
+        Dim Pos = Arm.aaRd_PPParameter.aaRd_PPArmPos, Z = {Hw.Axis.PPZ1, Hw.Axis.PPZ2}
+        Dim Heights = {If(Head = e_PPArmHeadNum.Head1, Pos.PP1Pos, Pos.PP2Pos).ZPickDie, If(Head = e_PPArmHeadNum.Head1, Pos.PP2Pos, Pos.PP1Pos).ZPlaceDie}
+        Dim Before = Z.Select(Function(Axis) Axis.Moves.Count).ToArray()
+        Assert.True(LoopCycle(Arm, Hw, Head, Head = e_PPArmHeadNum.Head2, Head = e_PPArmHeadNum.Head1))
+        Assert.Equal(Status.Ready, Arm.aaRd_Status_System_Ready)
+        Return Heights.Select(Function(Height) String.Join("+", Z.Where(Function(Axis, i) Axis.Moves.Skip(Before(i)).Contains(Height)).Select(Function(Axis) Axis.AxisName))).ToArray()
+    End Function
+
     Private Shared Sub Place(Arm As PPArm.PPArm, Hw As HardwareInitialize.Hardware, Head As e_PPArmHeadNum, PP1Die As Boolean, PP2Die As Boolean)
         NextCycle(Arm, Hw, PP1Die, PP2Die)
         Within(5, Sub() Arm.aaa_Place(Head))
@@ -75,6 +86,7 @@ Public Class ApiTests
         Assert.StartsWith(Code, Arm.aaa_GetErrorMessage)
     End Sub
 
+    ''' <summary>The PA model (the code's ST600) runs PickPlaceLoopST600 with the per-head place loop.</summary>
     <Fact>
     Public Sub PickPlaceLoopRunsCyclesOnBothHeadsAndEnds()
         Dim Hw As New HardwareInitialize.Hardware
@@ -85,17 +97,14 @@ Public Class ApiTests
         Arm.aaa_ReCycleStartTime()
         Dim CycleStart As Double = W.CycleStartTime
 
-        ' Head 1 picks; no head holds a die yet.
-        Assert.True(LoopCycle(Arm, Hw, e_PPArmHeadNum.Head1, False, False))
-        Assert.Equal(Status.Ready, Arm.aaRd_Status_System_Ready)
+        ' Each head picks on its own Z axis while the other head places on its own.
+        Assert.Equal({"PPZ1", "PPZ2"}, PickAndPlaceAxes(Arm, Hw, e_PPArmHeadNum.Head1))
         Assert.True(Arm.aaRd_PP_CanPickDie_Status AndAlso Arm.aaRd_PP_CanPlaceDie_Status)
-        Assert.Equal({1, 1, 0}, {Used.PP1PickUseTimes, Used.NeedleUseTimes, Used.BondDieCount})
+        Assert.Equal({1, 1, 1}, {Used.PP1PickUseTimes, Used.NeedleUseTimes, Used.BondDieCount})
         Assert.True(W.CycleTime > 0 AndAlso W.CycleStartTime > CycleStart)
-
-        ' Head 2 picks while head 1 holds its die and places it.
-        Assert.True(LoopCycle(Arm, Hw, e_PPArmHeadNum.Head2, True, False))
-        Assert.Equal({1, 1}, {Used.PP2PickUseTimes, Used.BondDieCount})
-        Assert.Equal(1, Arm.aaWt_frmMachineReport.BondCount)
+        Assert.Equal({"PPZ2", "PPZ1"}, PickAndPlaceAxes(Arm, Hw, e_PPArmHeadNum.Head2))
+        Assert.Equal({1, 2}, {Used.PP2PickUseTimes, Used.BondDieCount})
+        Assert.Equal(2, Arm.aaWt_frmMachineReport.BondCount)
         Assert.True(Arm.aaRd_PP_CanPickDie_Status AndAlso Arm.aaRd_PP_CanPlaceDie_Status)
 
         ' Head 1 again, but head 2 shows no die: its pick failed, so head 1 does not pick.
@@ -127,21 +136,21 @@ Public Class ApiTests
     End Sub
 
     <Fact>
-    Public Sub St600ModelRunsItsOwnLoop()
-        ShareVariable.UserPath.MachineInfo.MachineModel = ShareVariable.e_MachineModel.ST600
+    Public Sub RaModelRunsTheOrdinaryLoops()
+        ShareVariable.UserPath.MachineInfo.MachineModel = ShareVariable.e_MachineModel.RA
         Try
             Dim Hw As New HardwareInitialize.Hardware
-            ' The arm's Home commands PPX only on the PA and RA families; here the rotation is homed already.
-            Hw.Axis.PPX.GoHome()
             Dim Arm = Homed(Hw)
-            Dim Used = Arm.aaRd_PPParameter.aaRd_MachineUseFrequency
+            Dim Used = Arm.aaRd_PPParameter.aaRd_MachineUseFrequency, W = Arm.aaWt_AutoRun_WaittingTime
             StartLoops(Arm)
-            ' Head 1 picks while head 2 places the die it holds.
-            Assert.True(LoopCycle(Arm, Hw, e_PPArmHeadNum.Head1, False, True))
-            Assert.Equal(Status.Ready, Arm.aaRd_Status_System_Ready)
+            ' The pick is always lowered on PPZ1 and the place on PPZ2, whichever head picks.
+            Assert.Equal({"PPZ1", "PPZ2"}, PickAndPlaceAxes(Arm, Hw, e_PPArmHeadNum.Head1))
             Assert.Equal({1, 1, 1}, {Used.PP1PickUseTimes, Used.NeedleUseTimes, Used.BondDieCount})
+            Dim CycleStart As Double = W.CycleStartTime
+            Assert.Equal({"PPZ1", "PPZ2"}, PickAndPlaceAxes(Arm, Hw, e_PPArmHeadNum.Head2))
+            Assert.Equal({1, 2}, {Used.PP2PickUseTimes, Used.BondDieCount})
             Assert.True(Arm.aaRd_PP_CanPickDie_Status AndAlso Arm.aaRd_PP_CanPlaceDie_Status)
-            Assert.True(Arm.aaWt_AutoRun_WaittingTime.CycleTime > 0)
+            Assert.True(W.CycleTime > 0 AndAlso W.CycleStartTime > CycleStart)
             Within(5, AddressOf Arm.aaa_WaitPickPlaceLoopEnd)
         Finally
             ShareVariable.UserPath.MachineInfo.MachineModel = ShareVariable.e_MachineModel.PA
