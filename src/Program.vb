@@ -27,7 +27,7 @@ Module Program
             .aaWt_CycleRunOption = New CycleRunOption.frmCycleRunOption,
             .aaWt_frmMachineReport = New RunReport.frmMachineReport,
             .aaWt_AutoRun_WaittingTime = WaittingTime,
-            .aaWt_AutoPP_Process_Par = New TopShareClass.TimeChartParameter.P_N_P_SettingTime_Parameter,
+            .aaWt_AutoPP_Process_Par = If(TopShareClass.TimeChartParameter.P_N_P_SettingTime_Parameter.LoadDataFromFile(), New TopShareClass.TimeChartParameter.P_N_P_SettingTime_Parameter),
             .aaWt_SysFatherName = "Machine"}
         Arm.aaa_Initialize(Hardware)
         Arm.aaa_LoadDataFromFile(New List(Of String))

@@ -377,6 +377,7 @@ Partial Public Class UserPPAlignment
         Msgbox.ShowDialog(MsgArray(Count - 1), Msgbox.e_Style.OKOnly, Msgbox.e_Graphic.Information, "")
       End If
     End If
+    RefreshTextBox()
 
     ' Calling the checked camera's handler reapplies its settings from the data just loaded.
     If rdbWafer.Checked Then

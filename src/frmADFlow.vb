@@ -522,6 +522,8 @@ Partial Public Class frmADFlow
     Private Sub UpdatForm()
         lblReadValue1.Text = mADFlowParameter.PP1ReadValue.ToString()
         lblReadValue2.Text = mADFlowParameter.PP2ReadValue.ToString()
+        lblFlow1Offset.Text = mADFlowOffset.PP1Offset
+        lblFlow2Offset.Text = mADFlowOffset.PP2Offset
         nudPPPickScale.Value = mADFlowParameter.PickScale
         nudPPPlaceScale.Value = mADFlowParameter.PlaceScale
         nudMinCupLevel.Value = mADFlowParameter.MinCupLevel
@@ -530,8 +532,6 @@ Partial Public Class frmADFlow
         nudPPCleanScale.Value = mADFlowParameter.CleanScale
         nudPPMessureScale.Value = mADFlowParameter.MessureScale
         cbAutoUse.Checked = mADFlowParameter.IsUse
-        lblFlow1Offset.Text = mADFlowOffset.PP1Offset
-        lblFlow2Offset.Text = mADFlowOffset.PP2Offset
         ' The level labels exclude the offset. Every controller write adds the offset back.
         lblPP1PickLevel.Text = CInt(mADFlowParameter.PP1ReadValue * mADFlowParameter.PickScale / 100).ToString
         lblPP1PlaceLevel.Text = CInt(mADFlowParameter.PP1ReadValue * mADFlowParameter.PlaceScale / 100).ToString

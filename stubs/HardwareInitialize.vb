@@ -13,12 +13,14 @@ Namespace HardwareInitialize
         Public ReadOnly Property Port As New PortList
         Public ReadOnly Property Cam As New CameraList
 
+        ''' <summary>Ranges that hold the taught positions of stubs/PPparameter.vb; the Z axes are symmetric
+        ''' around 0, since a height calibration may scan a Z axis towards -MaxPosition.</summary>
         Public Class AxisList
-            Public ReadOnly Property PPX As New Motor("PPX")
-            Public ReadOnly Property PPY As New Motor("PPY")
-            Public ReadOnly Property PPZ1 As New Motor("PPZ1")
-            Public ReadOnly Property PPZ2 As New Motor("PPZ2")
-            Public ReadOnly Property NeedleZ As New Motor("NeedleZ")
+            Public ReadOnly Property PPX As New Motor("PPX", 0, 100000)
+            Public ReadOnly Property PPY As New Motor("PPY", 0, 10000)
+            Public ReadOnly Property PPZ1 As New Motor("PPZ1", -20000, 20000)
+            Public ReadOnly Property PPZ2 As New Motor("PPZ2", -20000, 20000)
+            Public ReadOnly Property NeedleZ As New Motor("NeedleZ", 0, 3000)
         End Class
 
         Public Class CylinderList

@@ -37,8 +37,8 @@ Namespace MotionDriver
     End Class
 
     Public Class ScalePosition
-        Public Property MinPosition As Double = -100000
-        Public Property MaxPosition As Double = 300000
+        Public Property MinPosition As Double
+        Public Property MaxPosition As Double
         Public Property HomePosition As Double = 0
     End Class
 
@@ -98,9 +98,11 @@ Namespace MotionDriver
     End Class
 
     Public Class Motor
-        Public Sub New(AxisName As String)
+        Public Sub New(AxisName As String, MinPosition As Double, MaxPosition As Double)
             Me.AxisName = AxisName
             Parameters = New MotorParameters(AxisName)
+            Parameters.RunScalePosition.MinPosition = MinPosition
+            Parameters.RunScalePosition.MaxPosition = MaxPosition
         End Sub
 
         Public ReadOnly Property AxisName As String

@@ -135,8 +135,19 @@ Namespace TopShareClass
             Public PepperpotDownDelayTime_ms As Integer = 0
 
             Public Sub SaveDataToFile()
-                ST.FileXml.SaveDataToFile(Path.Combine(ShareVariable.UserPath.Machine.ParametersPath, "P_N_P_SettingTime_Parameter.xml"), Me, GetType(P_N_P_SettingTime_Parameter), Nothing)
+                ST.FileXml.SaveDataToFile(FileName, Me, GetType(P_N_P_SettingTime_Parameter), Nothing)
             End Sub
+
+            ''' <summary>The settings SaveDataToFile wrote; Nothing when there are none.</summary>
+            Public Shared Function LoadDataFromFile() As P_N_P_SettingTime_Parameter
+                Return ST.FileXml.LoadDataFromFile(FileName, GetType(P_N_P_SettingTime_Parameter), Nothing)
+            End Function
+
+            Private Shared ReadOnly Property FileName As String
+                Get
+                    Return Path.Combine(ShareVariable.UserPath.Machine.ParametersPath, "P_N_P_SettingTime_Parameter.xml")
+                End Get
+            End Property
         End Class
 
     End Class

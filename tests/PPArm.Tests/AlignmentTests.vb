@@ -101,8 +101,9 @@ Public Class AlignmentTests
 
             U.btnPPYPickDown.PerformClick()
             P.aaRd_PPArmHabit.WaferLight2 = 55
+            U.hslWaferExposure2.Value = 77
             U.btnUndo.PerformClick()
-            Assert.Equal({Y, 44.0}, {P.aaRd_PPArmPos.PP1Pos.PPYPickDiePos, P.aaRd_PPArmHabit.WaferLight2})
+            Assert.Equal({Y, 44.0, 44.0}, {P.aaRd_PPArmPos.PP1Pos.PPYPickDiePos, P.aaRd_PPArmHabit.WaferLight2, CDbl(U.hslWaferExposure2.Value)})
             Assert.Empty(Texts)
         Finally
             Arm.Close()

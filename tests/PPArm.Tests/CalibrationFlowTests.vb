@@ -164,6 +164,19 @@ Public Class CalibrationFlowTests
     End Sub
 
     <Fact>
+    Public Sub ThresholdsWrittenAtTheStartIncludeTheOffsets()
+        NewArm()
+        Dim Xml = Path.Combine(ShareVariable.UserPath.Process.ProcessPath, "ADFlow.Xml")
+        Dim Offset = Path.Combine(ShareVariable.UserPath.Machine.ParametersPath, "Flow", "Offset.Xml")
+        File.WriteAllText(Xml, File.ReadAllText(Xml).Replace("<PP1ReadValue>0", "<PP1ReadValue>2000").Replace("<PP2ReadValue>0", "<PP2ReadValue>1500"))
+        File.WriteAllText(Offset, File.ReadAllText(Offset).Replace("<PP1Offset>0", "<PP1Offset>100").Replace("<PP2Offset>0", "<PP2Offset>50"))
+        Dim Hw As New HardwareInitialize.Hardware
+        PPArm.Program.CreateArm(Hw)
+        Dim Rs = Hw.Port.LightControl.Rs232
+        Assert.Equal({1700, 1100, 1250, 800}, {Rs.Threshold(0, 0), Rs.Threshold(0, 1), Rs.Threshold(1, 0), Rs.Threshold(1, 1)})
+    End Sub
+
+    <Fact>
     Public Sub FlowDialogUpdatesSavesUndoesAndMovesTheArm()
         Dim Hw As New HardwareInitialize.Hardware, Texts As New List(Of String)
         Dim Arm = HomedArm(Hw, Texts)

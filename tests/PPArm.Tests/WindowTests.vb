@@ -243,9 +243,12 @@ Public Class WindowTests
         Assert.Equal(Pos.PP1Pos.XPickDie.ToString, Arm.txtXPickDie1.Text)
         Arm.txtPickTouchDiePos1.Text = "13000"
         Arm.txt_H11Data.Text = "70"
+        Arm.txtPPXdelaytime.Text = "7"
         Assert.Equal(Color.Yellow, Arm.btnSave.BackColor)
         Arm.btnSave.PerformClick()
         Assert.Equal(13070.0, Pos.PP1Pos.ZPickDie)
+        ' A restart on the same data hands the arm the saved process times.
+        Assert.Equal(7, PPArm.Program.CreateArm(New HardwareInitialize.Hardware).aaWt_AutoPP_Process_Par.SettingTime_PP_X_E)
         Dim Machine As String = Path.Combine(ShareVariable.UserPath.Machine.ParametersPath, "PPArm", "PPArm")
         Assert.Contains("<ZPickDie>13070<", File.ReadAllText(Path.Combine(Machine, "PPArmPos.xml")))
         Assert.True(Arm.aaRd_Status_System_Data)
