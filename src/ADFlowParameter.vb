@@ -7,16 +7,15 @@ Public Class ADFlowParameter
         Dim ADFlowFileName As String = Path.Combine(FilePath, FileName)
         LoadMessage.Add("AD Flow Path = " & ADFlowFileName)
         ' When the file is missing here, a file from the old Flow folder is moved in before any
-        ' defaults are written. After the move the whole old folder is deleted, including any
-        ' other file kept there.
+        ' defaults are written. After the move the old folder is deleted only when nothing else is
+        ' kept there.
         If File.Exists(ADFlowFileName) = False Then
             LoadMessage.Add("File Not Found , Save Data To File")
             Dim OldADFlowFileName As String = Path.Combine(OldFilePath, FileName)
             If File.Exists(OldADFlowFileName) Then
                 File.Move(OldADFlowFileName, ADFlowFileName)
-                ' This is the same folder ADFlowOffset reads Offset.Xml from, so that file goes
-                ' with it.
-                Directory.Delete(OldFilePath, True)
+                ' This is the same folder ADFlowOffset reads Offset.Xml from, so that file keeps it.
+                If Directory.GetFileSystemEntries(OldFilePath).Length = 0 Then Directory.Delete(OldFilePath, True)
             Else
                 ' Writes the defaults (Pick 80, the other scales 50) so the load below has a file
                 ' to read.

@@ -245,6 +245,7 @@ Partial Public Class PPArm
             aFrmDebugMotion = New HardwareInitialize.frmDebugMotion
             aFrmDebugMotion.aaa_Initialize(Me.PParmhardware.Needle)
             aFrmDebugMotion.ShowDialog()
+            aFrmDebugMotion.Dispose()
             PParmhardware.Needle.Parameters.CopyMotorSpeedsFile(ShareVariable.UserPath.Process.ProcessPath)
         End If
     End Sub
@@ -423,6 +424,7 @@ Partial Public Class PPArm
             aFrmDebugMotion = New HardwareInitialize.frmDebugMotion
             aFrmDebugMotion.aaa_Initialize(Me.PParmhardware.PPX)
             aFrmDebugMotion.ShowDialog()
+            aFrmDebugMotion.Dispose()
             ' After the dialog closes, the max speeds are reapplied to the table and the motor
             ' speed file is copied into the process path.
             mPPTable.SetPPMaxSpeed()
@@ -440,7 +442,8 @@ Partial Public Class PPArm
             aFrmDebugMotion = New HardwareInitialize.frmDebugMotion
             aFrmDebugMotion.aaa_Initialize(Me.PParmhardware.PPY)
             aFrmDebugMotion.ShowDialog()
-
+            aFrmDebugMotion.Dispose()
+            PParmhardware.PPY.Parameters.CopyMotorSpeedsFile(ShareVariable.UserPath.Process.ProcessPath)
         End If
     End Sub
 
@@ -453,6 +456,7 @@ Partial Public Class PPArm
             aFrmDebugMotion = New HardwareInitialize.frmDebugMotion
             aFrmDebugMotion.aaa_Initialize(Me.PParmhardware.PPZ1)
             aFrmDebugMotion.ShowDialog()
+            aFrmDebugMotion.Dispose()
             mPPTable.SetPPMaxSpeed()
             PParmhardware.PPZ1.Parameters.CopyMotorSpeedsFile(ShareVariable.UserPath.Process.ProcessPath)
         End If
@@ -488,6 +492,7 @@ Partial Public Class PPArm
             aFrmDebugMotion = New HardwareInitialize.frmDebugMotion
             aFrmDebugMotion.aaa_Initialize(Me.PParmhardware.PPZ2)
             aFrmDebugMotion.ShowDialog()
+            aFrmDebugMotion.Dispose()
             mPPTable.SetPPMaxSpeed()
             PParmhardware.PPZ2.Parameters.CopyMotorSpeedsFile(ShareVariable.UserPath.Process.ProcessPath)
         End If

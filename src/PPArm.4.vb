@@ -370,8 +370,8 @@ Partial Public Class PPArm
             mPPTable.PickUp_NeedleUp_n_StartNeedleDown(NowPickHeadID01, CycleTimerStart1, IsHaveDie, True)
         End If
 
-        ' Placing is skipped when the rotate step reported an error. The cycle time and Ready
-        ' status below are still written in that case.
+        ' Placing is skipped when the rotate step reported an error. The cycle time below is
+        ' still written in that case, and the status is set to eError instead of Ready.
         If IsHaveError01 = False Then
             mPPTable.PPArmSingleHeadDiePlace(NowPickHeadID01)
         End If
@@ -379,8 +379,7 @@ Partial Public Class PPArm
         ' Elapsed time is the timer reading minus the start value. For example, a start of 12000
         ' and a reading of 12850 give a cycle time of 850.
         mPPTable.aaWt_AutoRun_WaittingTime.CycleTime = Timer.GetRealTimerInMs - CycleTimerStart1
-        ' The status is set to Ready whether or not an error was reported.
-        aaRd_Status_System_Ready = e_SystemStatus.Ready
+        aaRd_Status_System_Ready = If(IsHaveError01, e_SystemStatus.eError, e_SystemStatus.Ready)
 
     End Sub
 

@@ -349,8 +349,7 @@ Partial Public Class PPArm
         aaRd_PPParameter.aaRd_PPArmPar.CleanCupPickUpTimes = Val(txt_MaxCleanHeadC.Text) * 1000
         aaRd_PPParameter.aaRd_PPArmPar.ChangeNeedleAlarmTimes = Val(txt_MaxCleanNeedleC.Text) * 1000
         aaRd_PPParameter.aaRd_PPArmPar.ChangeCupAlarmTimes = Val(txt_MaxChangeHeadC.Text) * 1000
-        ' CInt on the raw text, unlike Val, throws on empty or non-numeric input.
-        aaRd_PPParameter.aaRd_PPArmPar.AirCupPickUpTimes = CInt(txtAirCup.Text) * 1000
+        aaRd_PPParameter.aaRd_PPArmPar.AirCupPickUpTimes = CInt(Val(txtAirCup.Text)) * 1000
 
         ' Here the entry is rounded before scaling, so 2.5 becomes 2000, while the fields above
         ' keep fractions: 2.5 becomes 2500.

@@ -265,9 +265,9 @@ Public Class CalibHeight
             MeasureMotor.StartGoAbs_n_Wait(BackStartPos)
             ActionVac.StartGo(e_IOStatusMode.FORWARD_ON)
             WaitmS(1000)
-            ' The sensor must read clear at the backed-off position before the fine scan
-            ' starts. Otherwise the first fine step would report contact at once.
-            If TouchSensor.CheckSensorActive = e_ActNorMode.Detect Then
+            ' The sensor must read its resting state again at the backed-off position before the
+            ' fine scan starts. Otherwise the first fine step would report contact at once.
+            If TouchSensor.CheckSensorActive <> SensorNormalStatus Then
                 MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S699, MessageBox.Msgbox.e_Style.OKOnly, MessageBox.Msgbox.e_Graphic.Critical, "")
                 GoTo MeasureErr
             End If

@@ -354,9 +354,9 @@ Jmp_ReStart:
 
 
         mPPTable.aaRd_CheckFlowStatus = 1
-        aaRd_Status_System_Ready = e_SystemStatus.Ready
         ' Set only at the end of aaa_Place; aaa_Place2 leaves it unchanged.
         mPPTable.aaRd_PPX_PickMoveValue = 1500
+        aaRd_Status_System_Ready = e_SystemStatus.Ready
     End Sub
 
     Public Sub aaa_Place2(ByVal PlaceHead As e_PPArmHeadNum)
@@ -481,7 +481,9 @@ Jmp_ReStart:
                 If PP2NextToCheckFlowSensor = True Then
                     mPP2PickFailTimes = 0
                     mDifferentCupContinuePickFailCount = 0
-                    mMaxOutOfRangeC.Add(True)
+                    SyncLock mMaxOutOfRangeLock
+                        mMaxOutOfRangeC.Add(True)
+                    End SyncLock
                 End If
             Else
                 _aaRd_PP_CanPickDie_Status = False
@@ -520,7 +522,9 @@ Jmp_ReStart:
                     mPP1PickFailTimes += 1
                     mDifferentCupContinuePickFailCount += 1
 
-                    mMaxOutOfRangeC.Add(False)
+                    SyncLock mMaxOutOfRangeLock
+                        mMaxOutOfRangeC.Add(False)
+                    End SyncLock
                 End If
             Else
                 If PP2NextToCheckFlowSensor = True Then
@@ -529,7 +533,9 @@ Jmp_ReStart:
                     mPP2PickFailTimes += 1
                     mDifferentCupContinuePickFailCount += 1
 
-                    mMaxOutOfRangeC.Add(False)
+                    SyncLock mMaxOutOfRangeLock
+                        mMaxOutOfRangeC.Add(False)
+                    End SyncLock
                 End If
             End If
 

@@ -513,7 +513,8 @@ Public Class PPTable
         .TouchSensor = mPParmhardware.PP2Flow
         PPZPos = mfrmPPParameter.aaRd_PPArmPos.PP2Pos
 
-        PPZMotor = mPParmhardware.PPZ2
+        ' The back-off after the touch moves the axis that measured it.
+        PPZMotor = .MeasureMotor
         .ActionVac = mPParmhardware.PP2Vacuum
       End If
 
@@ -3428,7 +3429,8 @@ Public Class PPTable
       aaa_WaitTableStop(e_PPMotorID.NeedleZ)
     Else
       Do
-        NeedleUpScope.Add(Timer.GetRealTimerInMs, GetEncoderPosition(e_PPMotorID.NeedleZ) - NeedleBasePos)
+        Dim ScopeTime As Double = Timer.GetRealTimerInMs
+        If Not NeedleUpScope.ContainsKey(ScopeTime) Then NeedleUpScope.Add(ScopeTime, GetEncoderPosition(e_PPMotorID.NeedleZ) - NeedleBasePos)
       Loop While Not IsTableStop(e_PPMotorID.NeedleZ)
     End If
     mPP_WorkTime.Needle_GoUp_JJ.EndTime = Timer.GetRealTimerInMs

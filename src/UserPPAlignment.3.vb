@@ -195,27 +195,27 @@ Partial Public Class UserPPAlignment
                 ' PPZ2 is shown as the pick position and PPZ1 as the place position.
                 If mPickSystem.HeadId <> Global.PPparameter.PPClass.ePPArm.PP1 Then
                     val = PParmhardware.PPZ2.CommandPosition
-                    Me.labPickPos.Text = Format("0000", val)
+                    Me.labPickPos.Text = Format(val, "0000")
                     val = PParmhardware.PPZ1.CommandPosition
-                    Me.labPlacePos.Text = Format("0000", val)
+                    Me.labPlacePos.Text = Format(val, "0000")
                 Else
                     val = PParmhardware.PPZ1.CommandPosition
-                    Me.labPickPos.Text = Format("0000", val)
+                    Me.labPickPos.Text = Format(val, "0000")
                     val = PParmhardware.PPZ2.CommandPosition
-                    Me.labPlacePos.Text = Format("0000", val)
+                    Me.labPlacePos.Text = Format(val, "0000")
                 End If
 
             ' On these models PPZ1 is always shown as the pick head and PPZ2 as the place head.
             Case ShareVariable.e_MachineModel.ZSM200B, ShareVariable.e_MachineModel.ZSM1B, ShareVariable.e_MachineModel.AttachingMachineCameraLink, ShareVariable.e_MachineModel.AttachingMachine, ShareVariable.e_MachineModel.ZSM100B, _
                  ShareVariable.e_MachineModel.ZSM300B, ShareVariable.e_MachineModel.ZSM200S, ShareVariable.e_MachineModel.AttachingMachineCQFP
                 val = PParmhardware.PPZ1.CommandPosition
-                Me.labPickPos.Text = Format("0000", val)
+                Me.labPickPos.Text = Format(val, "0000")
                 val = PParmhardware.PPZ2.CommandPosition
-                Me.labPlacePos.Text = Format("0000", val)
+                Me.labPlacePos.Text = Format(val, "0000")
         End Select
 
         val = PParmhardware.Needle.CommandPosition
-        Me.labNeedlePos.Text = Format("0000", val)
+        Me.labNeedlePos.Text = Format(val, "0000")
     End Sub
     Private Sub RefreshTextBox()
         Dim PPOffset As PPparameter.PP_Offset = _PPparameter.aaRd_PPArmOffset

@@ -179,7 +179,7 @@ Partial Public Class UserPPAlignment
         Public Sub UpdateText()
             If PickPos IsNot Nothing Then
                 txtPPYPick.Text = PickPos.PPYPickDiePos.ToString
-                labPickPos.Text = Format("0000", PickZ.CommandPosition)
+                labPickPos.Text = Format(PickZ.CommandPosition, "0000")
             Else
                 MessageBox.Msgbox.ShowDialog(My.Resources.ClickPP1OrPP2First, MessageBox.Msgbox.e_Style.OK, MessageBox.Msgbox.e_Graphic.None, "")
             End If

@@ -156,7 +156,7 @@ Partial Public Class UserPPAlignment
             Form.Controls.SetControlDisabled()
             PPZGoUp_NZGoHome()
             PPX.StartGoAbs_n_Wait(PPparameter.PP1Pos.XEndAcquirePos, 1)
-            txtTrashCan.Text = PPparameter.PP2Pos.XGoTrashCan
+            txtEndAcquire.Text = PPparameter.PP1Pos.XEndAcquirePos
             ' Trash-can, cup-change and acquire moves pass the pick and place group box names when
             ' enabling controls again, while the pick moves call it with no names.
             Form.Controls.SetControlEnabled(Me.PickGroupBox.Name, Me.PlaceGroupBox.Name)

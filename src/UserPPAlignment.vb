@@ -119,7 +119,7 @@ Partial Public Class UserPPAlignment
     ' sent to where it already is.
     Dim MovePos As Double = PParmhardware.Needle.CommandPosition - Val(TxtStep.Text)
     PParmhardware.Needle.StartGoAbs_n_Wait(MovePos)
-    labNeedlePos.Text = Format("0000", MovePos)
+    labNeedlePos.Text = Format(MovePos, "0000")
     SetControlEnabled(Me.Controls)
   End Sub
 
@@ -128,7 +128,7 @@ Partial Public Class UserPPAlignment
 
     Dim MovePos As Double = PParmhardware.Needle.CommandPosition + Val(TxtStep.Text)
     PParmhardware.Needle.StartGoAbs_n_Wait(MovePos)
-    labNeedlePos.Text = Format("0000", MovePos)
+    labNeedlePos.Text = Format(MovePos, "0000")
     SetControlEnabled(Me.Controls)
   End Sub
 

@@ -166,9 +166,9 @@ Partial Public Class frmADFlow
             ' A negative reading is clamped to 0, so a low reading still counts toward the
             ' change-cup limit.
             If tNowValue < 0 Then tNowValue = 0
-            ' The change-cup count compares the raw reading, before the offset is removed. The
-            ' range check below uses the offset-corrected value.
-            If tNowValue < mADFlowParameter.MinCupLevel Then
+            ' The change-cup count, like the range check below, compares the offset-corrected
+            ' value.
+            If tNowValue - mADFlowOffset.PP1Offset < mADFlowParameter.MinCupLevel Then
                 _ChangeCupCount1 += 1
             Else
                 _ChangeCupCount1 = 0
@@ -205,7 +205,7 @@ Partial Public Class frmADFlow
         Else
             Call mAD_DA.GetADValue_n_WaitStop(e_ADNumber.AD1, tNowValue)
             If tNowValue < 0 Then tNowValue = 0
-            If tNowValue < mADFlowParameter.MinCupLevel Then
+            If tNowValue - mADFlowOffset.PP2Offset < mADFlowParameter.MinCupLevel Then
                 _ChangeCupCount2 += 1
             Else
                 _ChangeCupCount2 = 0
