@@ -33,11 +33,13 @@ Public Class AlignmentTests
             U.btnPlaceHead.PerformClick()
             Assert.Equal({Pos.PP2Pos.XPickDie, Pos.PP2Pos.PPYPickDiePos}, {Hw.Axis.PPX.CommandPosition, Hw.Axis.PPY.CommandPosition})
             Assert.Equal({CObj(Cross.PP2PickCrossLine)}, U.CogDisplay1.Crosses.Keys.ToArray())
+            ' A position under 1000 shows with four digits.
+            Pos.PP2Pos.ZPickDie = 500
             U.btnPickHeadDown.PerformClick()
-            Assert.Equal(Pos.PP2Pos.ZPickDie, Hw.Axis.PPZ2.CommandPosition)
+            Assert.Equal(500.0, Hw.Axis.PPZ2.CommandPosition)
             U.btnPlaceHeadUp.PerformClick()
             Assert.Equal(Pos.PP1Pos.ZgoUpPos, Hw.Axis.PPZ1.CommandPosition)
-            Assert.Equal({Pos.PP2Pos.ZPickDie.ToString, Pos.PP1Pos.ZgoUpPos.ToString}, {U.labPickPos.Text, U.labPlacePos.Text})
+            Assert.Equal({"0500", Pos.PP1Pos.ZgoUpPos.ToString}, {U.labPickPos.Text, U.labPlacePos.Text})
 
             U.btnPickHead.PerformClick()
             Assert.Equal({Pos.PP1Pos.XPickDie, Pos.PP1Pos.PPYPickDiePos}, {Hw.Axis.PPX.CommandPosition, Hw.Axis.PPY.CommandPosition})
@@ -47,6 +49,10 @@ Public Class AlignmentTests
             U.btnNeedleUp.PerformClick() : U.btnNeedleStepUp.PerformClick()
             Assert.Equal({Pos.PP2Pos.ZPlaceDie + 10, Pos.NZGoUpPos + 10}, {Hw.Axis.PPZ2.CommandPosition, Hw.Axis.NeedleZ.CommandPosition})
             Assert.Equal({(Pos.PP2Pos.ZPlaceDie + 10).ToString, (Pos.NZGoUpPos + 10).ToString}, {U.labPlacePos.Text, U.labNeedlePos.Text})
+            U.btnNeedleDown.PerformClick() : U.btnNeedleStepUp.PerformClick()
+            Assert.Equal((Pos.NZGobackPos + 10).ToString("0000"), U.labNeedlePos.Text)
+            U.btnNeedleStepDown.PerformClick()
+            Assert.Equal({Pos.NZGobackPos.ToString("0000"), Pos.NZGobackPos}, {U.labNeedlePos.Text, CObj(Hw.Axis.NeedleZ.CommandPosition)})
 
             ' Nudges change the stored positions, not the file.
             Dim Y = Pos.PP1Pos.PPYPickDiePos, X = Pos.PP1Pos.XPickDie
@@ -64,6 +70,14 @@ Public Class AlignmentTests
             U.btnPP1VacuumOff.PerformClick() : U.btnTrashCanVacuumOn.PerformClick()
             U.RefreshStatus()
             Assert.Equal({Color.Green, Color.Lavender, Color.Green}, {U.btnPP1VacuumOff.BackColor, U.btnPP1VacuumOn.BackColor, U.btnTrashCanVacuumOn.BackColor})
+            ' The models whose status refresh shows the Z positions: PPZ1 picks (PP1 chosen), PPZ2 places.
+            Hw.Axis.PPZ1.StartGoAbs_n_Wait(300) : Hw.Axis.PPZ2.StartGoAbs_n_Wait(400)
+            For Each Model In {ShareVariable.e_MachineModel.ZSM1T, ShareVariable.e_MachineModel.ZSM200B}
+                ShareVariable.UserPath.MachineInfo.MachineModel = Model
+                U.RefreshStatus()
+                Assert.Equal({"0300", "0400"}, {U.labPickPos.Text, U.labPlacePos.Text})
+            Next
+            ShareVariable.UserPath.MachineInfo.MachineModel = ShareVariable.e_MachineModel.PA
 
             U.rdbBin.Checked = True : U.rdbBinLight2.Checked = True
             Assert.Same(U.CogDisplay1, Hw.Cam.BinCCD.LiveDisplay)
@@ -75,6 +89,7 @@ Public Class AlignmentTests
             Assert.EndsWith("PPZ2", Texts(0))
             Assert.Equal(Pos.PP1Pos.XPickDie, Hw.Axis.PPX.CommandPosition)
         Finally
+            ShareVariable.UserPath.MachineInfo.MachineModel = ShareVariable.e_MachineModel.PA
             Arm.Close()
         End Try
     End Sub

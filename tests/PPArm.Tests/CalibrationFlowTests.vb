@@ -85,6 +85,33 @@ Public Class CalibrationFlowTests
         Assert.Equal(R.Cmd_MsgString_S698, Texts(0))
         Assert.Equal(330.0, Pos.PickTouchDiePos_µm)
         Assert.Single(Assert.Single(Shown))
+
+        ' A sensor that rests on "signal on" and drops at the touch: the second pass starts from its rest state.
+        Hw.Sen.PPZ1FlowSensor.StateWhen = Function() If(Z.FeedbackPosition >= 250, e_ActNorMode.Normal, e_ActNorMode.Detect)
+        Charts(Sub() Arm.aaa_PPArmZCupPickMeasure(e_PPArmHeadNum.Head1, True, False, Status))
+        Assert.True(Status)
+        Assert.Equal(250.0, Pos.PickTouchDiePos_µm)
+    End Sub
+
+    <Fact>
+    Public Sub NeedleCalibrationWithPP2OnTheRaModelBacksOffTheAxisThatTouched()
+        ShareVariable.UserPath.MachineInfo.MachineModel = ShareVariable.e_MachineModel.RA
+        Dim Hw As New HardwareInitialize.Hardware, Texts As New List(Of String)
+        Dim Arm = HomedArm(Hw, Texts)
+        Dim U = Arm.UserPPAlignment1
+        Try
+            ' PP2's cup meets the die at PPZ1 330; backed off by 100, the needle lifts the die to it at 500.
+            Hw.Sen.PPZ2FlowSensor.StateWhen = Function() If(Hw.Axis.PPZ1.FeedbackPosition >= 330 OrElse Hw.Axis.NeedleZ.FeedbackPosition >= 500, e_ActNorMode.Active, e_ActNorMode.Normal)
+            Arm.Show(3)
+            U.btnPickHead.PerformClick() : U.btnPlaceHead.PerformClick()
+            U.txtPP1Up.Text = "100"
+            Assert.Equal(2, Charts(AddressOf U.btnNeedleMeasure.PerformClick).Count)
+            Assert.Equal(230.0, Hw.Axis.PPZ1.Moves(Hw.Axis.PPZ1.Moves.LastIndexOf(330.0) + 1))
+            Assert.Equal(500.0, Arm.aaRd_PPParameter.aaRd_PPArmPos.NZTouchPos_µm)
+        Finally
+            Arm.Close()
+            ShareVariable.UserPath.MachineInfo.MachineModel = ShareVariable.e_MachineModel.PA
+        End Try
     End Sub
 
     <Fact>
@@ -174,6 +201,13 @@ Public Class CalibrationFlowTests
         PPArm.Program.CreateArm(Hw)
         Dim Rs = Hw.Port.LightControl.Rs232
         Assert.Equal({1700, 1100, 1250, 800}, {Rs.Threshold(0, 0), Rs.Threshold(0, 1), Rs.Threshold(1, 0), Rs.Threshold(1, 1)})
+        ' ADFlow.Xml still in the old Flow folder, beside Offset.Xml: moved in, the offsets kept.
+        File.Move(Xml, Path.Combine(ShareVariable.UserPath.Machine.ParametersPath, "Flow", "ADFlow.Xml"))
+        Hw = New HardwareInitialize.Hardware
+        PPArm.Program.CreateArm(Hw)
+        Rs = Hw.Port.LightControl.Rs232
+        Assert.Equal({1700, 1100, 1250, 800}, {Rs.Threshold(0, 0), Rs.Threshold(0, 1), Rs.Threshold(1, 0), Rs.Threshold(1, 1)})
+        Assert.True(File.Exists(Xml))
     End Sub
 
     <Fact>

@@ -147,6 +147,11 @@ Public Class WindowTests
         Assert.Equal({Pos.PP1Pos.XPickDie, Pos.PP2Pos.XPickDie}, Hw.Axis.PPX.Moves)
         Assert.True(Arm.aaWt_AutoRun_WaittingTime.CycleTime >= 0)
         Assert.Equal(PPArm.PPArm.e_SystemStatus.Ready, Arm.aaRd_Status_System_Ready)
+        ' A die still on the picking head: the place is skipped and the status shows the error.
+        Hw.Sen.PPZ1FlowSensor.State = e_ActNorMode.Active
+        Arm.btnPP_PickPlace.PerformClick()
+        Assert.Equal(PPArm.PPArm.e_SystemStatus.eError, Arm.aaRd_Status_System_Ready)
+        Assert.Equal(1, Hw.Axis.PPZ1.Moves.Where(Function(z) z = Pos.PP1Pos.ZPlaceDie).Count())
     End Sub
 
     <Fact>
@@ -244,9 +249,11 @@ Public Class WindowTests
         Arm.txtPickTouchDiePos1.Text = "13000"
         Arm.txt_H11Data.Text = "70"
         Arm.txtPPXdelaytime.Text = "7"
+        Arm.txtAirCup.Text = ""
         Assert.Equal(Color.Yellow, Arm.btnSave.BackColor)
         Arm.btnSave.PerformClick()
         Assert.Equal(13070.0, Pos.PP1Pos.ZPickDie)
+        Assert.Equal(0, Arm.aaRd_PPParameter.aaRd_PPArmPar.AirCupPickUpTimes)
         ' A restart on the same data hands the arm the saved process times.
         Assert.Equal(7, PPArm.Program.CreateArm(New HardwareInitialize.Hardware).aaWt_AutoPP_Process_Par.SettingTime_PP_X_E)
         Dim Machine As String = Path.Combine(ShareVariable.UserPath.Machine.ParametersPath, "PPArm", "PPArm")
