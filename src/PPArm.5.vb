@@ -307,10 +307,10 @@ Partial Public Class PPArm
 
         ' Every outcome ends by resetting the flow-check status and reporting the system Ready.
         mPPTable.aaRd_CheckFlowStatus = 1
-        aaRd_Status_System_Ready = e_SystemStatus.Ready
-
         'For 500up, Go Earlier Return point
         mPPTable.aaRd_PPX_PickMoveValue = 1500
+        aaRd_Status_System_Ready = e_SystemStatus.Ready
+
 
 
         Exit Sub
