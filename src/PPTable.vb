@@ -390,7 +390,7 @@ Public Class PPTable
     ' reference, set the clean-cup threshold, then search.
     SUB_NeedleGoHomePosition_n_WaitStop()
 
-    If UseHeadId = 0 Then
+    If UseHeadId = e_PPArmHeadNum.PP1Head Then
       PP1VacuumOn()
     Else
       PP2VacuumOn()
@@ -409,7 +409,7 @@ Public Class PPTable
     With CalibPickHead
       .aaWt_WorkPPHeadNum = UseHeadId
       .aaWt_frmADFlow = aaWt_frmADFlow
-      If UseHeadId = 0 Then
+      If UseHeadId = e_PPArmHeadNum.PP1Head Then
         .aaWt_Star_Pos = 0
         .aaWt_End_Pos = mPParmhardware.PPZ1.Parameters.RunScalePosition.MaxPosition
         .MeasureMotor = mPParmhardware.PPZ1
@@ -457,12 +457,12 @@ Public Class PPTable
       ' whether or not it was kept.
       If MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S695 + PPZPos.CleanTouchPos_µm.ToString + vbCrLf + _
                                       My.Resources.Cmd_MsgString_S691 + CalibPickHead.aaRd_TouchPointPos.ToString + vbCrLf + _
-                                      My.Resources.Cmd_MsgString_S692, 3, 0, "") = 2 Then
+                                      My.Resources.Cmd_MsgString_S692, MessageBox.Msgbox.e_Style.YesNo, MessageBox.Msgbox.e_Graphic.None, "") = 2 Then
         PPZPos.CleanTouchPos_µm = CalibPickHead.aaRd_TouchPointPos
         Calib_CountPickOffsetData(UseHeadId)
       End If
     Else
-      MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S696, 2, 1)
+      MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S696, MessageBox.Msgbox.e_Style.Critical, MessageBox.Msgbox.e_Graphic.Critical)
     End If
 
     aaWt_frmADFlow.SetPickPlaceThreshold(UseHeadId)
@@ -487,7 +487,7 @@ Public Class PPTable
     With CalibPickHead
       .aaWt_WorkPPHeadNum = PickHeadId
       .aaWt_frmADFlow = aaWt_frmADFlow
-      If PickHeadId = 0 Then
+      If PickHeadId = e_PPArmHeadNum.PP1Head Then
         .aaWt_Star_Pos = 0
         .aaWt_End_Pos = mPParmhardware.PPZ1.Parameters.RunScalePosition.MaxPosition
         .MeasureMotor = mPParmhardware.PPZ1
@@ -550,7 +550,7 @@ Public Class PPTable
     End If
     WaitmS(10)
 
-    If PickHeadId = 0 Then
+    If PickHeadId = e_PPArmHeadNum.PP1Head Then
       PP1VacuumOff()
     Else
       PP2VacuumOff()
@@ -579,7 +579,7 @@ Public Class PPTable
     Else
       RunEndPos = mfrmPPParameter.aaRd_PPArmPos.NZGoUpPos + 500
     End If
-    RunEndPos = 1800
+    RunEndPos = mMaxNeedle_MoveDistance
 
     With CalibPickHead
       .aaWt_Star_Pos = mPParmhardware.Needle.Parameters.RunScalePosition.HomePosition
@@ -593,7 +593,7 @@ Public Class PPTable
 
       .MeasureMotor = mPParmhardware.Needle
 
-      If PickHeadId = 0 Then
+      If PickHeadId = e_PPArmHeadNum.PP1Head Then
         .TouchSensor = mPParmhardware.PP1Flow
       Else
         .TouchSensor = mPParmhardware.PP2Flow
@@ -630,11 +630,11 @@ Public Class PPTable
       ' Only warnings: the value is still offered for acceptance.
       If ShareVariable.UserPath.MachineInfo.MachineModel = e_MachineModel.PA Then
         If NeedleDownTouchPos + mfrmPPParameter.aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight > mPParmhardware.Needle.Parameters.RunScalePosition.MaxPosition Then
-          MessageBox.Msgbox.ShowDialog("Touch Position = " & NeedleDownTouchPos & " + " & mfrmPPParameter.aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight & " > Needle Motor Software Max Value", 2, 1)
+          MessageBox.Msgbox.ShowDialog("Touch Position = " & NeedleDownTouchPos & " + " & mfrmPPParameter.aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight & " > Needle Motor Software Max Value", MessageBox.Msgbox.e_Style.Critical, MessageBox.Msgbox.e_Graphic.Critical)
         End If
       Else
         If NeedleDownTouchPos + mfrmPPParameter.aaRd_PPArmOffset.BlueHeight + mfrmPPParameter.aaRd_PPArmOffset.h11_PickDieOffset > mPParmhardware.Needle.Parameters.RunScalePosition.MaxPosition Then
-          MessageBox.Msgbox.ShowDialog("Touch Position = " & NeedleDownTouchPos & " + Blue Tape = " & mfrmPPParameter.aaRd_PPArmOffset.BlueHeight & " + Pick Over = " & mfrmPPParameter.aaRd_PPArmOffset.h11_PickDieOffset & " > Needle Motor Software Max Value", 2, 1)
+          MessageBox.Msgbox.ShowDialog("Touch Position = " & NeedleDownTouchPos & " + Blue Tape = " & mfrmPPParameter.aaRd_PPArmOffset.BlueHeight & " + Pick Over = " & mfrmPPParameter.aaRd_PPArmOffset.h11_PickDieOffset & " > Needle Motor Software Max Value", MessageBox.Msgbox.e_Style.Critical, MessageBox.Msgbox.e_Graphic.Critical)
         End If
       End If
 
@@ -642,7 +642,7 @@ Public Class PPTable
       ' Accepting with result 2 stores the touch position and recomputes all needle positions.
       If MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S690 + mfrmPPParameter.aaRd_PPArmPos.NZTouchPos_µm.ToString + vbCrLf + _
                                       My.Resources.Cmd_MsgString_S691 + NeedleDownTouchPos.ToString + vbCrLf + _
-                                      My.Resources.Cmd_MsgString_S692, 3, 0, "") = 2 Then
+                                      My.Resources.Cmd_MsgString_S692, MessageBox.Msgbox.e_Style.YesNo, MessageBox.Msgbox.e_Graphic.None, "") = 2 Then
 
         mfrmPPParameter.aaRd_PPArmPos.NZTouchPos_µm = NeedleDownTouchPos
         Calib_CountNeedleOffsetData(PickHeadId)
@@ -675,7 +675,7 @@ Public Class PPTable
       .aaWt_WorkPPHeadNum = PickHeadId
       .aaWt_frmADFlow = aaWt_frmADFlow
 
-      If PickHeadId = 0 Then
+      If PickHeadId = e_PPArmHeadNum.PP1Head Then
         .aaWt_Star_Pos = 0
         .aaWt_End_Pos = mPParmhardware.PPZ1.Parameters.RunScalePosition.MaxPosition
         .MeasureMotor = mPParmhardware.PPZ1
@@ -731,7 +731,7 @@ Public Class PPTable
                                                       PPZPos.PickTouchDiePos_µm.ToString + vbCrLf + _
                                                       My.Resources.Cmd_MsgString_S691 + _
                                                       CalibPickHead.aaRd_TouchPointPos.ToString + vbCrLf + _
-                                                      My.Resources.Cmd_MsgString_S692, 3, 0, "") = 2 Then
+                                                      My.Resources.Cmd_MsgString_S692, MessageBox.Msgbox.e_Style.YesNo, MessageBox.Msgbox.e_Graphic.None, "") = 2 Then
 
 
         PPZPos.PickTouchDiePos_µm = CalibPickHead.aaRd_TouchPointPos
@@ -743,7 +743,7 @@ Public Class PPTable
       If Not IsAutoCalib Then
         MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S694 + vbCrLf + _
                                      My.Resources.Cmd_MsgString_S702 + vbCrLf + _
-                                     My.Resources.Cmd_MsgString_S703, 2, 1)
+                                     My.Resources.Cmd_MsgString_S703, MessageBox.Msgbox.e_Style.Critical, MessageBox.Msgbox.e_Graphic.Critical)
       End If
     End If
 
@@ -774,7 +774,7 @@ Public Class PPTable
       .aaWt_WorkPPHeadNum = PlaceHeadId
       .aaWt_frmADFlow = aaWt_frmADFlow
 
-      If PlaceHeadId = 0 Then
+      If PlaceHeadId = e_PPArmHeadNum.PP1Head Then
         .aaWt_Star_Pos = 0
         ' On non-PA models head 0 is measured with PPZ2 and its positive range.
         If ShareVariable.UserPath.MachineInfo.MachineModel = e_MachineModel.PA Then
@@ -826,7 +826,7 @@ Public Class PPTable
     If RunSucceed Then
       If IsAutoCalib OrElse MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S701 + PPZPos.PlaceTouchDiePos_µm.ToString + vbCrLf + _
                                                          My.Resources.Cmd_MsgString_S691 + CalibPlaceHead.aaRd_TouchPointPos.ToString + vbCrLf + _
-                                                         My.Resources.Cmd_MsgString_S692, 3, 0, "") = 2 Then
+                                                         My.Resources.Cmd_MsgString_S692, MessageBox.Msgbox.e_Style.YesNo, MessageBox.Msgbox.e_Graphic.None, "") = 2 Then
 
         PPZPos.PlaceTouchDiePos_µm = CalibPlaceHead.aaRd_TouchPointPos
         Calib_CountPlaceOffsetData(PlaceHeadId)
@@ -838,7 +838,7 @@ Public Class PPTable
         If Not aaWt_frmADFlow.IsCupReady(PlaceHeadId) Then
           RunSucceed = False
           If Not IsAutoCalib Then
-            MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S686, 2, 1)
+            MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S686, MessageBox.Msgbox.e_Style.Critical, MessageBox.Msgbox.e_Graphic.Critical)
           Else
             ShowMessageString(My.Resources.Cmd_MsgString_S686, "Calib_PlaceHeight")
           End If
@@ -859,7 +859,7 @@ Public Class PPTable
       If Not IsAutoCalib Then
         MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S687 + vbCrLf + _
                                      My.Resources.Cmd_MsgString_S702 + vbCrLf + _
-                                     My.Resources.Cmd_MsgString_S703, 2, 1)
+                                     My.Resources.Cmd_MsgString_S703, MessageBox.Msgbox.e_Style.Critical, MessageBox.Msgbox.e_Graphic.Critical)
       End If
 
     End If
@@ -883,7 +883,7 @@ Public Class PPTable
 
 #Region "SUB: Motor Sub Function"
   ''' <summary>
-  ''' Used in this class only as the progress value 400 for pick and place.
+  ''' How far the needle goes down below its go-back (or start) position.
   ''' </summary>
   Const NeedleGodownForSpeed As Integer = 400
   Private Const mMaxNeedle_MoveDistance As Integer = 1800
@@ -1093,10 +1093,9 @@ Public Class PPTable
 #Region "Need Wait Motor Stop Sub"
   Public Sub aaa_WaitPickMoveSafe(ByVal NowPickHeadID As e_PPArmHeadNum)
     Dim GoCmdRunPos As Double
-    Dim PPZ1GoUp As e_PPMotorID = e_PPMotorID.PPZ1
 
     '等Command Run Finish
-    aaa_WaitTableStop(PPZ1GoUp)
+    aaa_WaitTableStop(e_PPMotorID.PPZ1)
 
     ' Waits for PPZ1 to stop, then spins without sleeping until the needle encoder is at or below
     ' touch − safe, or the needle stops. Example: touch 1000, safe 300 → 700.
@@ -1181,11 +1180,11 @@ Public Class PPTable
 
       With mfrmPPParameter
 
-        Dim NeedleCutHeightıμm As Double = Math.Abs(.aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight - .aaRd_DieSizeNeedleHeight.MinWorkNeedleHeight)
+        Dim NeedleCutHeight_µm As Double = Math.Abs(.aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight - .aaRd_DieSizeNeedleHeight.MinWorkNeedleHeight)
 
         If .aaRd_PPArmPar.ChangeNeedleAlarmTimes <> 0 Then
-          Dim NeedCutByOnePulseμm As Double = NeedleCutHeightıμm / .aaRd_PPArmPar.ChangeNeedleAlarmTimes
-          .aaRd_PPArmOffset.h22_NeedleGoUpOffset += CInt(NeedCutByOnePulseμm * .aaRd_MachineUseFrequency.NeedleUseTimes)
+          Dim NeedleCutPerUse_µm As Double = NeedleCutHeight_µm / .aaRd_PPArmPar.ChangeNeedleAlarmTimes
+          .aaRd_PPArmOffset.h22_NeedleGoUpOffset += CInt(NeedleCutPerUse_µm * .aaRd_MachineUseFrequency.NeedleUseTimes)
 
           If .aaRd_PPArmOffset.h22_NeedleGoUpOffset > .aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight Then
             .aaRd_PPArmOffset.h22_NeedleGoUpOffset = .aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight
@@ -1198,7 +1197,7 @@ Public Class PPTable
 
   End Sub
 
-  Private _AddNeedleHeight_n_CountCounter As Integer
+  Private mNeedleUseCounter As Integer
   Private Sub AddNeedleHeight_n_Count()
     With mfrmPPParameter
       '加計針數
@@ -1208,18 +1207,18 @@ Public Class PPTable
 
       '加針高
       If aaWt_CycleRunOption.aaa_GetIsUseAutoNeedleUpSupply Then
-        _AddNeedleHeight_n_CountCounter += 1
+        mNeedleUseCounter += 1
         ' The same wear rule is applied in steps of 10000 needle uses. Example: 0.001 per use →
         ' +10 per step. The counter resets when the auto-supply option is off, dropping partial
         ' counts.
-        If _AddNeedleHeight_n_CountCounter >= 10000 Then
-          _AddNeedleHeight_n_CountCounter = 0
+        If mNeedleUseCounter >= 10000 Then
+          mNeedleUseCounter = 0
 
-          Dim NeedleCutHeightıμm As Double = Math.Abs(.aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight - .aaRd_DieSizeNeedleHeight.MinWorkNeedleHeight)
+          Dim NeedleCutHeight_µm As Double = Math.Abs(.aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight - .aaRd_DieSizeNeedleHeight.MinWorkNeedleHeight)
 
           If .aaRd_PPArmPar.ChangeNeedleAlarmTimes <> 0 Then
-            Dim NeedCutByOnePulseμm As Double = NeedleCutHeightıμm / .aaRd_PPArmPar.ChangeNeedleAlarmTimes
-            .aaRd_PPArmOffset.h22_NeedleGoUpOffset += CInt(NeedCutByOnePulseμm * 10000)
+            Dim NeedleCutPerUse_µm As Double = NeedleCutHeight_µm / .aaRd_PPArmPar.ChangeNeedleAlarmTimes
+            .aaRd_PPArmOffset.h22_NeedleGoUpOffset += CInt(NeedleCutPerUse_µm * 10000)
 
             If .aaRd_PPArmOffset.h22_NeedleGoUpOffset > .aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight Then
               .aaRd_PPArmOffset.h22_NeedleGoUpOffset = .aaRd_DieSizeNeedleHeight.MaxWorkNeedleHeight
@@ -1229,7 +1228,7 @@ Public Class PPTable
           End If
         End If
       Else
-        _AddNeedleHeight_n_CountCounter = 0
+        mNeedleUseCounter = 0
       End If
     End With
 
@@ -1271,7 +1270,6 @@ Public Class PPTable
 
   Function GetCommandPosition(ByVal AxisID As e_PPMotorID) As Double
     ' An axis not listed returns 0.
-    GetCommandPosition = 0
     Select Case AxisID
       Case e_PPMotorID.PPX
         Return mPParmhardware.PPX.CommandPosition
@@ -1290,14 +1288,13 @@ Public Class PPTable
 
 
       Case Else
-        Return GetCommandPosition
+        Return 0
     End Select
 
   End Function
 
 
   Function GetEncoderPosition(ByVal AxisID As e_PPMotorID) As Double
-    GetEncoderPosition = 0
     Select Case AxisID
       Case e_PPMotorID.PPX
         Return mPParmhardware.PPX.FeedbackPosition
@@ -1315,7 +1312,7 @@ Public Class PPTable
         Return mPParmhardware.PPY.FeedbackPosition
 
       Case Else
-        Return GetEncoderPosition
+        Return 0
     End Select
   End Function
 
@@ -1331,7 +1328,7 @@ Public Class PPTable
 
   End Function
   Public Function GetPPX_StartAcquirePos(ByVal NowPickHeadID As e_PPArmHeadNum) As Double
-    If NowPickHeadID = 0 Then
+    If NowPickHeadID = e_PPArmHeadNum.PP1Head Then
       Return mfrmPPParameter.aaRd_PPArmPos.PP1Pos.XStartAcquirePos
     Else
       Return mfrmPPParameter.aaRd_PPArmPos.PP1Pos.XEndAcquirePos
@@ -1344,7 +1341,7 @@ Public Class PPTable
   End Function
 
   Public Function GetPPY_PickPos(ByVal NowPickHeadID As e_PPArmHeadNum) As Double
-    If NowPickHeadID = 0 Then
+    If NowPickHeadID = e_PPArmHeadNum.PP1Head Then
 
       Return mfrmPPParameter.aaRd_PPArmPos.PP1Pos.PPYPickDiePos
     Else
@@ -1962,17 +1959,17 @@ Public Class PPTable
 
 #Region "PPZRunSpeed Change"
   Public Sub PPZChangeRunSpeed(ByVal AxisID As e_PPMotorID)
-    Dim GoPPZ2RunSpeed As MotionSpeedParameter
+    Dim PPZRunSpeed As MotionSpeedParameter
     Select Case AxisID
       Case e_PPMotorID.PPZ1
-        GoPPZ2RunSpeed = mPParmhardware.PPZ1.GetItemSpeed(0)
+        PPZRunSpeed = mPParmhardware.PPZ1.GetItemSpeed(0)
         ' Changes the velocity of a move in progress to speed item 0. Callers start a lift at
         ' index 1 and switch here once the head has cleared the needle height.
-        mPParmhardware.PPZ1.RunVelChange(GoPPZ2RunSpeed.Max_Vel, GoPPZ2RunSpeed.Tacc)
+        mPParmhardware.PPZ1.RunVelChange(PPZRunSpeed.Max_Vel, PPZRunSpeed.Tacc)
 
       Case e_PPMotorID.PPZ2
-        GoPPZ2RunSpeed = mPParmhardware.PPZ2.GetItemSpeed(0)
-        mPParmhardware.PPZ2.RunVelChange(GoPPZ2RunSpeed.Max_Vel, GoPPZ2RunSpeed.Tacc)
+        PPZRunSpeed = mPParmhardware.PPZ2.GetItemSpeed(0)
+        mPParmhardware.PPZ2.RunVelChange(PPZRunSpeed.Max_Vel, PPZRunSpeed.Tacc)
 
 
     End Select
@@ -2024,7 +2021,7 @@ Public Class PPTable
     Dim NowPickPPZPosition As PPparameter.PPArmPos.PPpos, NowPlacePPZPosition As PPparameter.PPArmPos.PPpos
     Dim PickDie_BlueHeight As Double
 
-    If NowPickHeadID = 0 Then
+    If NowPickHeadID = e_PPArmHeadNum.PP1Head Then
       NowPickPPZPosition = mfrmPPParameter.aaRd_PPArmPos.PP1Pos
       NowPlacePPZPosition = mfrmPPParameter.aaRd_PPArmPos.PP2Pos
       PickDie_BlueHeight = aaa_CalAddBlueHeight(e_PPArmHeadNum.PP1Head)
@@ -2035,7 +2032,7 @@ Public Class PPTable
     End If
 
     Dim NeedleUpTouchPos As Double
-    If NowPickHeadID = 0 Then
+    If NowPickHeadID = e_PPArmHeadNum.PP1Head Then
       NeedleUpTouchPos = mfrmPPParameter.aaRd_PPArmPos.NZGoUpPos
     Else
       NeedleUpTouchPos = mfrmPPParameter.aaRd_PPArmPos.NZGoUpForPP2Pos
@@ -2121,18 +2118,18 @@ Public Class PPTable
 
 
     'Fast Mode and Normal Mode Need wait xgo to Pick Die
-    Dim PPZMin_Axis As e_PPMotorID = e_PPMotorID.PPZ1
+    Dim PickPPZAxis As e_PPMotorID = e_PPMotorID.PPZ1
     ' In PickOnlyOneNeedleBall run mode the needle is not moved. PPZ1 goes straight to the touch
     ' position, and the needle use count is not increased.
     Dim NoCardRunOneNeddleOutSignal As Boolean = aaWt_CycleRunOption.aaa_TryRunMode(CycleRunOption.frmCycleRunOption.e_TryRunMode.PickOnlyOneNeedleBall)
     If NoCardRunOneNeddleOutSignal = False Then
       ' PPZ1 is the pick axis here for both head IDs. Needle and PPZ1 start together at PPZ1's
       ' speed item 0, and the needle goes to the head's needle up position.
-      NeedleUsePPZ_SameSpeedTableGo(PPZMin_Axis, NeedleUpTouchPos, NowPickPPZPosition.ZPickDie)
+      NeedleUsePPZ_SameSpeedTableGo(PickPPZAxis, NeedleUpTouchPos, NowPickPPZPosition.ZPickDie)
       AddNeedleHeight_n_Count()
     Else
       'Not need Wait Z Actual Pos
-      TableGo(PPZMin_Axis, NowPickPPZPosition.PickTouchDiePos_µm)
+      TableGo(PickPPZAxis, NowPickPPZPosition.PickTouchDiePos_µm)
     End If
 
 
@@ -2144,7 +2141,7 @@ Public Class PPTable
       aaWt_frmMachineReport.aaa_AddPP2UseCount()
     End If
 
-    aaa_WaitTableStop(PPZMin_Axis)
+    aaa_WaitTableStop(PickPPZAxis)
 
     aaRd_PPX_PickMoveValue = 1400
 
@@ -2180,15 +2177,14 @@ Public Class PPTable
       Timer.RealDelayIn_ms(aaWt_AutoPP_Process_Par.SettingTime_PPZDown)
     End If
 
-    ' Despite its name, BlueTime is a height: the set blue tape height plus the wear increment
-    ' from aaa_CalAddBlueHeight.
-    Dim BlueTime As Double = mfrmPPParameter.aaRd_PPArmOffset.BlueHeight + PickDie_BlueHeight
+    ' The set blue tape height plus the wear increment from aaa_CalAddBlueHeight.
+    Dim TotalBlueHeight As Double = mfrmPPParameter.aaRd_PPArmOffset.BlueHeight + PickDie_BlueHeight
 
-    Dim NeedleUpOffset As Double = NeedleUpTouchPos + BlueTime
+    Dim NeedleUpTargetPos As Double = NeedleUpTouchPos + TotalBlueHeight
     ' The lift of the pick head is h22 minus h11 minus that blue height, and it never goes below
     ' 0. Example: h22 500, h11 50, blue 30 + 20 → 500 − 50 − 50 = 400. With a touch position of
     ' 12000, PPZ1 goes to 11600.
-    Dim NeddleGoDownZgoUpOffset As Double = mfrmPPParameter.aaRd_PPArmOffset.h22_NeedleGoUpOffset - mfrmPPParameter.aaRd_PPArmOffset.h11_PickDieOffset - BlueTime
+    Dim NeddleGoDownZgoUpOffset As Double = mfrmPPParameter.aaRd_PPArmOffset.h22_NeedleGoUpOffset - mfrmPPParameter.aaRd_PPArmOffset.h11_PickDieOffset - TotalBlueHeight
     If NeddleGoDownZgoUpOffset < 0 Then NeddleGoDownZgoUpOffset = 0
     Dim PP1TouchPosNeedleGoUpOffset As Double = NowPickPPZPosition.PickTouchDiePos_µm - NeddleGoDownZgoUpOffset
 
@@ -2198,20 +2194,20 @@ Public Class PPTable
     If aaWt_AutoRun_WaittingTime.IsNeedleUpPapperPopTogetherDown Then
       '----------針與Paaper Pop 一起降
       If NoCardRunOneNeddleOutSignal = False Then
-        TableGo(e_PPMotorID.NeedleZ, NeedleUpOffset, 1)
+        TableGo(e_PPMotorID.NeedleZ, NeedleUpTargetPos, 1)
       End If
-      TableGo(PPZMin_Axis, PP1TouchPosNeedleGoUpOffset, 1)
+      TableGo(PickPPZAxis, PP1TouchPosNeedleGoUpOffset, 1)
       aaa_WaitTableStop(e_PPMotorID.NeedleZ)
-      aaa_WaitTableStop(PPZMin_Axis)
+      aaa_WaitTableStop(PickPPZAxis)
     Else
       '要先降Needle出來才降Pepper pot
       If NoCardRunOneNeddleOutSignal = False Then
-        TableGo(e_PPMotorID.NeedleZ, NeedleUpOffset, 1)
+        TableGo(e_PPMotorID.NeedleZ, NeedleUpTargetPos, 1)
       End If
 
       aaa_WaitTableStop(e_PPMotorID.NeedleZ)
-      TableGo(PPZMin_Axis, PP1TouchPosNeedleGoUpOffset, 1)
-      aaa_WaitTableStop(PPZMin_Axis)
+      TableGo(PickPPZAxis, PP1TouchPosNeedleGoUpOffset, 1)
+      aaa_WaitTableStop(PickPPZAxis)
     End If
 
     aaRd_PPX_PickMoveValue = 1600
@@ -2223,9 +2219,9 @@ Public Class PPTable
     ' zero, waited on, then held PepperpotDownDelayTime_ms if that is non-zero.
     If aaWt_CustomerParameter.Customer = "加賀東芝" Then
       Dim PepperPotAgainDownPos As Double = PP1TouchPosNeedleGoUpOffset - aaWt_AutoPP_Process_Par.PepperpotDownAgain
-      TableGo(PPZMin_Axis, PepperPotAgainDownPos, 1)
+      TableGo(PickPPZAxis, PepperPotAgainDownPos, 1)
 
-      aaa_WaitTableStop(PPZMin_Axis)
+      aaa_WaitTableStop(PickPPZAxis)
 
       '判定Pepper Pot 定位浪費時間
       If Not aaWt_AutoPP_Process_Par.PepperpotDownDelayTime_ms = 0 Then
@@ -2236,8 +2232,7 @@ Public Class PPTable
     aaRd_PPX_PickMoveValue = 1700
     aaa_PickMoveNextUpPosition()
 
-    ' The last pick progress value is 1800, the value of mMaxNeedle_MoveDistance.
-    aaRd_PPX_PickMoveValue = mMaxNeedle_MoveDistance
+    aaRd_PPX_PickMoveValue = 1800
 
   End Sub
 
@@ -2296,7 +2291,7 @@ Public Class PPTable
     NowTime = Timer.GetRealTimerInMs
 
     Dim NowPlacePPZPosition As PPparameter.PPArmPos.PPpos
-    If NowPickHeadID = 0 Then
+    If NowPickHeadID = e_PPArmHeadNum.PP1Head Then
       NowPlacePPZPosition = mfrmPPParameter.aaRd_PPArmPos.PP2Pos
     Else
       NowPlacePPZPosition = mfrmPPParameter.aaRd_PPArmPos.PP1Pos
@@ -2340,7 +2335,7 @@ Public Class PPTable
 
     End If
 
-    aaRd_PPX_PlaceMoveValue = NeedleGodownForSpeed
+    aaRd_PPX_PlaceMoveValue = 400
 
     Select Case ShareVariable.UserPath.MachineInfo.MachineModel
       Case e_MachineModel.VA
@@ -2375,15 +2370,15 @@ Public Class PPTable
     aaRd_PPX_PlaceMoveValue = 600
 
     'Go Away from RA Place Die Start
-    Dim PPZ2_Max_Axis As e_PPMotorID = e_PPMotorID.PPZ2
+    Dim PlacePPZAxis As e_PPMotorID = e_PPMotorID.PPZ2
 
-    TableGo(PPZ2_Max_Axis, NowPlacePPZPosition.ZPlaceDie, 1)
+    TableGo(PlacePPZAxis, NowPlacePPZPosition.ZPlaceDie, 1)
 
     aaRd_PPX_PlaceMoveValue = 700
     mfrmPPParameter.aaRd_MachineUseFrequency.AddBondDieCount()
     aaWt_frmMachineReport.aaa_AddBondCount()
 
-    aaa_WaitTableStop(PPZ2_Max_Axis)
+    aaa_WaitTableStop(PlacePPZAxis)
 
     aaRd_PPX_PlaceMoveValue = 800
 
@@ -2406,10 +2401,10 @@ Public Class PPTable
 
     aaRd_PPX_PlaceMoveValue = 900
 
-    Dim PickUpDelayTime As Double
-    PickUpDelayTime = aaWt_AutoPP_Process_Par.SettingTime_PlaceDelayTime
-    If Not PickUpDelayTime = 0 Then
-      Timer.RealDelayIn_ms(PickUpDelayTime)
+    Dim PlaceDelayTime As Double
+    PlaceDelayTime = aaWt_AutoPP_Process_Par.SettingTime_PlaceDelayTime
+    If Not PlaceDelayTime = 0 Then
+      Timer.RealDelayIn_ms(PlaceDelayTime)
     End If
 
     aaRd_PPX_PlaceMoveValue = 1000
@@ -2456,7 +2451,7 @@ Public Class PPTable
       Thread.CurrentThread.Join(1)
     Loop
 
-    aaRd_PPX_PlaceMoveValue = NeedleGodownForSpeed
+    aaRd_PPX_PlaceMoveValue = 400
     TableGo(NowPlacePPZMotor, NowPlacePPZPosition.ZPlaceDie)
 
     aaRd_PPX_PlaceMoveValue = 500
@@ -2582,7 +2577,6 @@ Public Class PPTable
   Public Sub SUB_PutDie_to_UnloadTrashCan(ByVal HeadId As TopShareClass.e_PPArmHeadNum, ByVal ADFlow As frmADFlow, ByVal IsAddCount As Boolean, ByRef Status As Boolean)
     Dim PPZPosition As PPparameter.PPArmPos.PPpos
     Dim VacuumID As e_PPArmVacuumID
-    Dim TrashTimes As Integer
     If HeadId = e_PPArmHeadNum.PP1Head Then
       PPZPosition = mfrmPPParameter.aaRd_PPArmPos.PP1Pos
       VacuumID = e_PPArmVacuumID.VacPPZ1
@@ -2604,8 +2598,7 @@ Public Class PPTable
     If mfrmPPParameter.aaRd_PPArmAlarm.TrashCanOnOff_C = 0 Then
       mfrmPPParameter.aaRd_PPArmAlarm.TrashCanOnOff_C = 1
     End If
-    TrashTimes = mfrmPPParameter.aaRd_PPArmAlarm.TrashCanOnOff_C
-    For L As Integer = 1 To TrashTimes
+    For L As Integer = 1 To mfrmPPParameter.aaRd_PPArmAlarm.TrashCanOnOff_C
       TrashVacuumOn()
       WaitmS(mfrmPPParameter.aaRd_PPArmTimer.TrashCanVacOnmS)
       TrashVacuumOff()
@@ -2737,7 +2730,6 @@ Public Class PPTable
   Public Sub PickandPlace_Rotate(ByVal NowPickHeadID As TopShareClass.e_PPArmHeadNum, ByRef PPickHeadwithDie As Boolean, ByRef PPlaceHeadwithDie As Boolean)
 
     Dim PPXRunValue As Integer = 0
-    Dim PPXCmdPosition As Double
 
     Dim NowPickPPZPosition As PPparameter.PPArmPos.PPpos, NowPlacePPZPosition As PPparameter.PPArmPos.PPpos
     If NowPickHeadID = e_PPArmHeadNum.PP1Head Then
@@ -2748,9 +2740,8 @@ Public Class PPTable
       NowPlacePPZPosition = mfrmPPParameter.aaRd_PPArmPos.PP1Pos
     End If
 
-    PPXCmdPosition = mPParmhardware.PPX.CommandPosition
     ' PPX uses speed index 1 unless it is already within 1 of the other head's pick X.
-    If Math.Abs(NowPlacePPZPosition.XPickDie - PPXCmdPosition) > 1 Then '如果與前一站相同就不必再計PPXRunValue
+    If Math.Abs(NowPlacePPZPosition.XPickDie - mPParmhardware.PPX.CommandPosition) > 1 Then '如果與前一站相同就不必再計PPXRunValue
       PPXRunValue = 1
     End If
 
@@ -2759,7 +2750,6 @@ Public Class PPTable
 
     aaRd_PPX_PickMoveValue = 600
 
-    Dim NeedleGoUp As e_PPMotorID = e_PPMotorID.NeedleZ
     'Run Needle Min(Pick, Place Head) 與Need等PPZ2 run到 Pre-Bond
     Dim GoNeedlePosition As Double
     With mfrmPPParameter.aaRd_PPArmPos
@@ -2772,9 +2762,9 @@ Public Class PPTable
     End With
 
     '先停住Run Needle
-    aaa_WaitTableStop(NeedleGoUp)
+    aaa_WaitTableStop(e_PPMotorID.NeedleZ)
 
-    TableGo(NeedleGoUp, GoNeedlePosition)
+    TableGo(e_PPMotorID.NeedleZ, GoNeedlePosition)
 
     If aaWt_AutoRun_WaittingTime.IsUsePlaceAir Then
       PP1VacuumOn()
@@ -2784,8 +2774,8 @@ Public Class PPTable
     ' The flow latches are closed first. The pick head is set to the empty threshold and the other
     ' head to the die-exist threshold.
     Dim ChkHeadId01 As TopShareClass.e_PPArmHeadNum = 1 - NowPickHeadID
-    aaWt_frmADFlow.LatchClose(0)
-    aaWt_frmADFlow.LatchClose(1)
+    aaWt_frmADFlow.LatchClose(e_PPArmHeadNum.PP1Head)
+    aaWt_frmADFlow.LatchClose(e_PPArmHeadNum.PP2Head)
 
     aaWt_frmADFlow.SetCheckDieEmptyThreshold(NowPickHeadID)
     aaWt_frmADFlow.SetCheckDieExistThreshold(ChkHeadId01)
@@ -2858,24 +2848,23 @@ Public Class PPTable
     Dim GoTargetPosition As Double
     Dim NowTime As Double
     Dim WaitLoopCount As Integer
-    Dim PPXCommand As Double
 
-    ' PPXCanPPZ_NextID is the other head (1 − pick head, so 0↔1). Its flow is checked for a die,
+    ' ChkHeadId01 is the other head (1 − pick head, so 0↔1). Its flow is checked for a die,
     ' while the pick head's flow is checked for empty.
-    Dim PPXCanPPZ_NextID As TopShareClass.e_PPArmHeadNum = 1 - NowPickHeadID
+    Dim ChkHeadId01 As TopShareClass.e_PPArmHeadNum = 1 - NowPickHeadID
 
     '設定check die exist進氣流量的閥值
     'check die exist的時候有die存在才吸，沒有die才放
-    aaWt_frmADFlow.LatchClose(0)
-    aaWt_frmADFlow.LatchClose(1)
+    aaWt_frmADFlow.LatchClose(e_PPArmHeadNum.PP1Head)
+    aaWt_frmADFlow.LatchClose(e_PPArmHeadNum.PP2Head)
 
     aaWt_frmADFlow.SetCheckDieEmptyThreshold(NowPickHeadID)
-    aaWt_frmADFlow.SetCheckDieExistThreshold(PPXCanPPZ_NextID)
+    aaWt_frmADFlow.SetCheckDieExistThreshold(ChkHeadId01)
 
     '先設定是待吸會來的作場
     Dim CheckDieMapHasData As Boolean = True
 
-    If PPXCanPPZ_NextID = e_PPArmHeadNum.PP1Head Then
+    If ChkHeadId01 = e_PPArmHeadNum.PP1Head Then
       If PP1_Head_DieTestData Is Nothing Then
         CheckDieMapHasData = False
       End If
@@ -2942,7 +2931,7 @@ Public Class PPTable
       End If
     Loop While Math.Abs(PPZPosition - WaitUpPPZPosition.ZPickDie) < GoTargetPosition AndAlso (Timer.GetRealTimerInMs - NowTime <= 100 OrElse Not IsTableStop(WaitUpPPZMotor))
 
-    aaRd_PPX_PickMoveValue = NeedleGodownForSpeed
+    aaRd_PPX_PickMoveValue = 400
 
     ' The head that must descend only has to be die height + safe height away from its place touch
     ' position.
@@ -2997,10 +2986,9 @@ Public Class PPTable
     aaRd_PPX_PickMoveValue = 800
     '-------------PPX Move Up and Run Down End------------------------------------
 
-    PPXCommand = mPParmhardware.PPX.CommandPosition
     ' When PPX is not at the other head's pick X, within 1, PPX moves with speed index 1.
     ' Otherwise it uses index 0.
-    If Math.Abs(NowPlacePPZPosition.XPickDie - PPXCommand) > 1 Then '如果與前一站相同就不必再計PPXRunValue
+    If Math.Abs(NowPlacePPZPosition.XPickDie - mPParmhardware.PPX.CommandPosition) > 1 Then '如果與前一站相同就不必再計PPXRunValue
       PPXRunValue = 1
     End If
 
@@ -3050,11 +3038,11 @@ Public Class PPTable
         PPickHeadwithDie = True
       End If
 
-      If IsPPZFlowSensorActive(PPXCanPPZ_NextID, True) OrElse (aaWt_CycleRunOption.aaa_TryRunMode(CycleRunOption.frmCycleRunOption.e_TryRunMode.FullDieWithStopRunAfter3strip) And CheckDieMapHasData) Then
+      If IsPPZFlowSensorActive(ChkHeadId01, True) OrElse (aaWt_CycleRunOption.aaa_TryRunMode(CycleRunOption.frmCycleRunOption.e_TryRunMode.FullDieWithStopRunAfter3strip) And CheckDieMapHasData) Then
         '這有無die要看你程式中對於此動作時prace的站有無die & Finish Run N Pick And Place
         PPlaceHeadwithDie = True
       Else
-        aaWt_frmADFlow.LatchStart(PPXCanPPZ_NextID)
+        aaWt_frmADFlow.LatchStart(ChkHeadId01)
         PPlaceHeadwithDie = False
       End If
     End If
@@ -3234,16 +3222,16 @@ Public Class PPTable
       End If
 
 
-      Dim NeedleGoDOwnBackCoil As Double, NeedleGoDownHomeCoil As Double
+      Dim NeedleGoDownPos As Double, NeedleHomePos As Double
       ' The needle returns to 400 below NZGobackPos, but never below its home position. Example:
       ' goback 900 → 500. With goback 400 and home 0 it goes to 0.
-      NeedleGoDOwnBackCoil = mfrmPPParameter.aaRd_PPArmPos.NZGobackPos - 400
-      NeedleGoDownHomeCoil = mPParmhardware.Needle.Parameters.RunScalePosition.HomePosition
+      NeedleGoDownPos = mfrmPPParameter.aaRd_PPArmPos.NZGobackPos - NeedleGodownForSpeed
+      NeedleHomePos = mPParmhardware.Needle.Parameters.RunScalePosition.HomePosition
 
-      If NeedleGoDOwnBackCoil > NeedleGoDownHomeCoil Then
-        TableGo(e_PPMotorID.NeedleZ, NeedleGoDOwnBackCoil, 0)
+      If NeedleGoDownPos > NeedleHomePos Then
+        TableGo(e_PPMotorID.NeedleZ, NeedleGoDownPos, 0)
       Else
-        TableGo(e_PPMotorID.NeedleZ, NeedleGoDownHomeCoil, 0)
+        TableGo(e_PPMotorID.NeedleZ, NeedleHomePos, 0)
       End If
 
     End If
@@ -3440,7 +3428,7 @@ Public Class PPTable
     WaitmS(5)
 
     '針下降時間
-    NeedleGoDownPos = NeedleStartPos - 400
+    NeedleGoDownPos = NeedleStartPos - NeedleGodownForSpeed
     NeedleHomePos = mPParmhardware.Needle.Parameters.RunScalePosition.HomePosition
     ' The down time ends once the needle passes back to its start height. The target is start −
     ' 400, but not below home.
