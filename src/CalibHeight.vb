@@ -302,9 +302,8 @@ MeasureErr:
         MeasureMotor.GoHome()
         Do
             Thread.CurrentThread.Join(1)
-        Loop Until MeasureMotor.IsGoHomeReady = 0 Or Math.Abs(mReadTimer.GetRealTimerInSec - TimeStart) >= 10.0
-        ' An IsGoHomeReady value of 0 means homing finished.
-        If MeasureMotor.IsGoHomeReady <> 0 Then
+        Loop Until MeasureMotor.IsGoHomeReady = e_MotorHomeStatus.Complete Or Math.Abs(mReadTimer.GetRealTimerInSec - TimeStart) >= 10.0
+        If MeasureMotor.IsGoHomeReady <> e_MotorHomeStatus.Complete Then
             MeasureMotor.SetGoHomeCancel()
             MessageBox.Msgbox.ShowDialog(My.Resources.Cmd_MsgString_S697, MessageBox.Msgbox.e_Style.OKOnly, MessageBox.Msgbox.e_Graphic.Critical, "")
             Status = False  'Homefail
@@ -333,9 +332,7 @@ MeasureErr:
     ''' modal message and returns False.
     ''' </summary>
     Private Function TableGo_n_WaitStopReady(ByVal TargetPosition As Double, ByVal DelayTime As Double) As Boolean
-        Dim gostatStatus As e_MotorReturnStatus
-        gostatStatus = MeasureMotor.StartGoAbs_n_Wait(TargetPosition)
-        Select Case gostatStatus
+        Select Case MeasureMotor.StartGoAbs_n_Wait(TargetPosition)
             Case e_MotorReturnStatus.MotionOK
                 Call WaitmS(DelayTime)
                 Return True

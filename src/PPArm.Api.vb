@@ -59,8 +59,8 @@ Partial Public Class PPArm
     End Sub
 
     Public Sub aaa_AllFlowLatchClose()
-        mfrmADFlow.LatchClose(0)
-        mfrmADFlow.LatchClose(1)
+        mfrmADFlow.LatchClose(e_PPArmHeadNum.PP1)
+        mfrmADFlow.LatchClose(e_PPArmHeadNum.PP2)
     End Sub
 
     Public Sub aaa_Calib_CountAllOFfsetData(ByVal CalibHead As e_PPArmHeadNum)
@@ -75,7 +75,7 @@ Partial Public Class PPArm
         aaRd_Status_System_Ready = e_SystemStatus.Busy
         mPPTable.SUB_PPArmGoSpace(WorkHead)
         ' Head 1 is selected only by 0; any other value is treated as head 2.
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             aaRd_PPParameter.aaRd_MachineUseFrequency.ChangePP1Cup()
             aaWt_frmMachineReport.aaa_ClearPP1UseCount()
         Else
@@ -148,7 +148,7 @@ Partial Public Class PPArm
     Public Sub aaa_CheckCupClean(ByRef WorkHead As e_PPArmHeadNum, ByRef Status As Boolean)
         ' A failure on either head clears the clean flags of both heads.
         Status = True
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             IsCup1Clean = True
             If aaRd_PPParameter.aaRd_PPArmPar.CleanCupPickUpTimes < aaRd_PPParameter.aaRd_MachineUseFrequency.PP1CleanCupUseTime Then
                 ShowMessageString(My.Resources.Err_MsgString_EP26, "aaa_CheckCupClean")
@@ -175,7 +175,7 @@ Partial Public Class PPArm
         ' With mNoIcCanRunF set, only the stored die data decides. Otherwise the head must both
         ' hold die data and report a die through IsHeadWithDie.
         If mNoIcCanRunF Then Return aaa_CheckHeadDieExist(WorkHead)
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             If mPPTable.PP1_Head_DieTestData IsNot Nothing AndAlso mPPTable.IsHeadWithDie(WorkHead) Then Return True
         Else
             If mPPTable.PP2_Head_DieTestData IsNot Nothing AndAlso mPPTable.IsHeadWithDie(WorkHead) Then Return True
@@ -187,7 +187,7 @@ Partial Public Class PPArm
         ' When mNoIcCanRunF is off, a die reported by IsHeadWithDie counts even with no die data.
         ' When it is on, only the die data is checked.
         If Not mNoIcCanRunF AndAlso mPPTable.IsHeadWithDie(WorkHead) Then Return True
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             If mPPTable.PP1_Head_DieTestData IsNot Nothing Then Return True
         Else
             If mPPTable.PP2_Head_DieTestData IsNot Nothing Then Return True
@@ -238,15 +238,15 @@ Partial Public Class PPArm
                     ' TotalVisionCount, and TotalVisionCount is above zero, so the division below
                     ' cannot hit zero. With fewer samples than checks, no rate alarm is raised.
                     If mOutOfRangeCCount > 0 AndAlso mOutOfRangeCCount >= mVisionTotalCount AndAlso mVisionTotalCount > 0 Then   '資料量大於總檢查次數
-                        Dim mEnableData = mMaxOutOfRangeC.Where(Function(item) item)
+                        Dim mPickSuccesses = mMaxOutOfRangeC.Where(Function(item) item)
                         ' Vision success rate as a percentage, rounded to two places. Example: 200
                         ' checks with 10 failures gives (200 - 10) / 200 * 100 = 95.00.
                         Dim mSuccessRate As Double = Math.Round((mVisionTotalCount - .TotalVisionFailCount) / mVisionTotalCount * 100, 2, MidpointRounding.AwayFromZero)
                         ' Share of True entries in mMaxOutOfRangeC as a percentage. Example: 180
                         ' True out of 200 entries gives 90.00. Against a 95.00 success rate this
                         ' raises E773.
-                        Dim mC As Double = Math.Round(mEnableData.Count / mOutOfRangeCCount * 100, 2, MidpointRounding.AwayFromZero)
-                        If mC < mSuccessRate Then   '拾取失敗率過高報警
+                        Dim mPickSuccessRate As Double = Math.Round(mPickSuccesses.Count / mOutOfRangeCCount * 100, 2, MidpointRounding.AwayFromZero)
+                        If mPickSuccessRate < mSuccessRate Then   '拾取失敗率過高報警
                             ' The sample list is emptied only when this alarm trips, so the next
                             ' check needs a full new set of samples.
                             mMaxOutOfRangeC.Clear()
@@ -281,7 +281,7 @@ Partial Public Class PPArm
     ''' Marks the cup clean and resets its clean counter, so aaa_CheckCupClean passes again.
     ''' </summary>
     Public Sub aaa_ClearCleanCupCount(ByVal WorkHead As e_PPArmHeadNum)
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             IsCup1Clean = True
             aaRd_PPParameter.aaRd_MachineUseFrequency.CleanPP1Cup()
         Else
@@ -349,7 +349,7 @@ Partial Public Class PPArm
     ''' returns Nothing.
     ''' </summary>
     Public Sub aaa_GetPlaceHeadDieData(ByVal WorkHead As e_PPArmHeadNum, ByRef PlaceDieData As MapSystem.WaferMapPoint)
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             PlaceDieData = mPPTable.PP1_Head_DieTestData
             mPPTable.PP1_Head_DieTestData = Nothing
         Else
@@ -391,7 +391,7 @@ Partial Public Class PPArm
 
         ' Flow is read before the trash move, so messages show the value from before the die was
         ' released.
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             mPP1FlowValue = mfrmADFlow.ReadNewValue(WorkHead)
             FlowValue = mPP1FlowValue
         Else
@@ -442,7 +442,7 @@ Partial Public Class PPArm
         End If
         ' On success only this head's die data and flow-check flag are cleared. Both stored flow
         ' values are reset regardless of which head was used.
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             mPPTable.PP1_Head_DieTestData = Nothing
             PP1NextToCheckFlowSensor = False
         Else
@@ -579,7 +579,7 @@ Partial Public Class PPArm
     End Sub
 
     Public Function aaa_IsAirCup(ByVal WorkHead As e_PPArmHeadNum) As Boolean
-        If WorkHead = 0 Then
+        If WorkHead = e_PPArmHeadNum.PP1 Then
             ' When the limit is exceeded the air-use count is cleared, so True is returned once
             ' per overrun, not on every call.
             If aaRd_PPParameter.aaRd_PPArmPar.AirCupPickUpTimes < aaRd_PPParameter.aaRd_MachineUseFrequency.PP1CupAirUseTimes Then
@@ -599,9 +599,9 @@ Partial Public Class PPArm
 
     Public Function aaa_IsHardwareError() As Boolean
         Dim Status As Boolean = True
-        ' A False result from IsMotorError marks the axis as faulty. The button colour toggles on
+        ' A False result from IsMotorReady marks the axis as faulty. The button colour toggles on
         ' each call, so polling makes faulty axes blink.
-        If Not (IsMotorError(PParmhardware.PPX)) Then
+        If Not (IsMotorReady(PParmhardware.PPX)) Then
             Status = False
             If btnPPX.BackColor = Color.Red Then
                 btnPPX.BackColor = Color.Transparent
@@ -613,7 +613,7 @@ Partial Public Class PPArm
             btnPPX.BackColor = Color.Transparent
         End If
 
-        If Not (IsMotorError(PParmhardware.PPY)) Then
+        If Not (IsMotorReady(PParmhardware.PPY)) Then
             Status = False
             If btnPPY.BackColor = Color.Red Then
                 btnPPY.BackColor = Color.Transparent
@@ -624,7 +624,7 @@ Partial Public Class PPArm
             btnPPY.BackColor = Color.Transparent
         End If
 
-        If Not (IsMotorError(PParmhardware.PPZ1)) Then
+        If Not (IsMotorReady(PParmhardware.PPZ1)) Then
             Status = False
             If btnPPZ1.BackColor = Color.Red Then
                 btnPPZ1.BackColor = Color.Transparent
@@ -635,7 +635,7 @@ Partial Public Class PPArm
             btnPPZ1.BackColor = Color.Transparent
         End If
 
-        If Not (IsMotorError(PParmhardware.PPZ2)) Then
+        If Not (IsMotorReady(PParmhardware.PPZ2)) Then
             Status = False
             If btnPPZ2.BackColor = Color.Red Then
                 btnPPZ2.BackColor = Color.Transparent
@@ -647,7 +647,7 @@ Partial Public Class PPArm
         End If
 
         ' Every path ends in this block. The function returns True only when all five axes pass.
-        If Not (IsMotorError(PParmhardware.Needle)) Then
+        If Not (IsMotorReady(PParmhardware.Needle)) Then
             Status = False
             If btnNeedle.BackColor = Color.Red Then
                 btnNeedle.BackColor = Color.Transparent

@@ -216,10 +216,10 @@ Partial Public Class PPArm
     End Sub
 
     Sub aaa_WaitShowMessageStringFinish()
-        If Not (mShowMessageString Is Nothing) AndAlso mShowMessageString.IsCompleted = False Then
+        If Not (mShowMessageAsyncResult Is Nothing) AndAlso mShowMessageAsyncResult.IsCompleted = False Then
             Do
                 Threading.Thread.CurrentThread.Join(1)
-            Loop While mShowMessageString.IsCompleted = False
+            Loop While mShowMessageAsyncResult.IsCompleted = False
         End If
     End Sub
 
@@ -280,14 +280,14 @@ Partial Public Class PPArm
             Exit Sub
         Else
             Dim mHead As TopShareClass.e_PPArmHeadNum
-            Dim aWaferWorkDieData As Boolean = False
+            Dim GiveUpStatus As Boolean = False
             Me.ButtonClickStart(btnPP_GiveupDie)
             If Me.rbWorkHead1.Checked = True Then
                 mHead = TopShareClass.e_PPArmHeadNum.PP1
             Else
                 mHead = TopShareClass.e_PPArmHeadNum.PP2
             End If
-            Me.aaa_GiveUpDie(mHead, aWaferWorkDieData, "")
+            Me.aaa_GiveUpDie(mHead, GiveUpStatus, "")
             Me.ButtonClickEnd(btnPP_GiveupDie)
         End If
     End Sub
@@ -561,7 +561,7 @@ Partial Public Class PPArm
     Private Sub ButtonClickEnd(ByVal Button As System.Windows.Forms.Button)
         Button.BackColor = System.Drawing.Color.Transparent
         ExtendMethod.Methods.SetControlEnabled(Me.Controls)
-        Me.ControlBox = mCancelButton
+        Me.ControlBox = mSavedControlBox
     End Sub
 
     Private Sub ButtonClickStart(ByVal Button As System.Windows.Forms.Button)
@@ -571,7 +571,7 @@ Partial Public Class PPArm
         ' The ControlBox state is saved before it is hidden, and ButtonClickEnd restores it. Calls
         ' must be paired and not nested, because a second Start would overwrite the saved value
         ' with False.
-        mCancelButton = Me.ControlBox
+        mSavedControlBox = Me.ControlBox
         Me.ControlBox = False
         Button.BackColor = System.Drawing.Color.Yellow
     End Sub

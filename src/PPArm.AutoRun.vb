@@ -151,23 +151,23 @@ Jmp_ReStart:
     Public Sub aaa_Place(ByVal PlaceHead As e_PPArmHeadNum)
         aaRd_Status_System_Ready = e_SystemStatus.Busy
 
-        Dim bIsNeedleUp As Boolean = False
-        Dim bIsBond As Boolean = False
+        Dim bIsPickHeadWithDie As Boolean = False
+        Dim bIsPlaceHeadWithDie As Boolean = False
         ' PickHead is the other head of the pair, so this works only while the two heads are
         ' numbered 0 and 1 (PlaceHead 0 gives PickHead 1, and 1 gives 0).
         Dim PickHead As e_PPArmHeadNum = CType(1 - CInt(PlaceHead), e_PPArmHeadNum)
         Dim StartWatchTime As Double = aaWt_AutoRun_WaittingTime.CycleStartTime
 
-        mPPTable.PickandPlace_01_Rotate(PickHead, StartWatchTime, bIsNeedleUp, bIsBond)
+        mPPTable.PickandPlace_01_Rotate(PickHead, StartWatchTime, bIsPickHeadWithDie, bIsPlaceHeadWithDie)
 
         _aaRd_PP_CanPickDie_Status = True
         _aaRd_PP_CanPlaceDie_Status = True
         Dim DontCarePickMove As Boolean = False
-        ' bIsBond decides the pick-fail count of PlaceHead, judged only when that head's check
-        ' flag is set. bIsNeedleUp decides the place-fail count of PickHead: it always rises when
-        ' true, and is reset only when flagged when false. Each pick-fail reset appends True to
+        ' bIsPlaceHeadWithDie decides the pick-fail count of PlaceHead, judged only when that head's
+        ' check flag is set. bIsPickHeadWithDie decides the place-fail count of PickHead: it always
+        ' rises when true, and is reset only when flagged when false. Each pick-fail reset appends True to
         ' mMaxOutOfRangeC, each pick-fail increment appends False.
-        If (Not bIsNeedleUp) And (bIsBond = True) Then
+        If (Not bIsPickHeadWithDie) And (bIsPlaceHeadWithDie = True) Then
             _aaRd_IsBond = True
             _aaRd_IsNeedleUp = False
             _aaRd_IsDataCanTransform = True
@@ -213,7 +213,7 @@ Jmp_ReStart:
                 PP2NextToCheckFlowSensor = True
                 PP1NextToCheckFlowSensor = False
             End If
-        ElseIf (Not bIsNeedleUp) And (Not bIsBond) Then
+        ElseIf (Not bIsPickHeadWithDie) And (Not bIsPlaceHeadWithDie) Then
             _aaRd_IsBond = False
             _aaRd_IsNeedleUp = False
             _aaRd_IsDataCanTransform = True
@@ -252,7 +252,7 @@ Jmp_ReStart:
 
             PP1NextToCheckFlowSensor = False
             PP2NextToCheckFlowSensor = False
-        ElseIf (bIsNeedleUp) And (bIsBond = True) Then
+        ElseIf (bIsPickHeadWithDie) And (bIsPlaceHeadWithDie = True) Then
             _aaRd_IsBond = True
             _aaRd_IsNeedleUp = False
             _aaRd_IsDataCanTransform = True
@@ -294,7 +294,7 @@ Jmp_ReStart:
                 PP2NextToCheckFlowSensor = True
                 PP1NextToCheckFlowSensor = False
             End If
-        ElseIf (bIsNeedleUp) And (Not bIsBond) Then
+        ElseIf (bIsPickHeadWithDie) And (Not bIsPlaceHeadWithDie) Then
             _aaRd_IsBond = False
             _aaRd_IsNeedleUp = False
             _aaRd_IsDataCanTransform = True
@@ -362,8 +362,8 @@ Jmp_ReStart:
     Public Sub aaa_Place2(ByVal PlaceHead As e_PPArmHeadNum)
         aaRd_Status_System_Ready = e_SystemStatus.Busy
 
-        Dim bIsNeedleUp As Boolean = False
-        Dim bIsBond As Boolean = False
+        Dim bIsPickHeadWithDie As Boolean = False
+        Dim bIsPlaceHeadWithDie As Boolean = False
         ' Same head pairing as in aaa_Place: the heads must be numbered 0 and 1.
         Dim PickHead As e_PPArmHeadNum = CType(1 - CInt(PlaceHead), e_PPArmHeadNum)
 
@@ -376,7 +376,7 @@ Jmp_ReStart:
         mPPTable.aaa_WaitPickMoveSafe(PlaceHead)
         mPPTable.aaa_WaitPlaceMoveSafe(PlaceHead)
 
-        mPPTable.PickandPlace_Rotate(PickHead, bIsNeedleUp, bIsBond)
+        mPPTable.PickandPlace_Rotate(PickHead, bIsPickHeadWithDie, bIsPlaceHeadWithDie)
 
         _aaRd_PP_CanPickDie_Status = True
         _aaRd_PP_CanPlaceDie_Status = True
@@ -384,9 +384,9 @@ Jmp_ReStart:
         'Put die to bond no need offset
         Dim bDontCarePickMove As Boolean = False
 
-        ' Outcome handling matches aaa_Place: bIsBond judges PlaceHead's pick count, bIsNeedleUp
-        ' judges PickHead's place count.
-        If (Not bIsNeedleUp) And (bIsBond = True) Then
+        ' Outcome handling matches aaa_Place: bIsPlaceHeadWithDie judges PlaceHead's pick count,
+        ' bIsPickHeadWithDie judges PickHead's place count.
+        If (Not bIsPickHeadWithDie) And (bIsPlaceHeadWithDie = True) Then
 
             mPPTable.StartPickPlace(PickHead, bDontCarePickMove, True, _aaRd_IsNeedleUp, _aaRd_IsBond)
             ' Set while the motion runs, between StartPickPlace and WaitPickPlaceFinish.
@@ -429,7 +429,7 @@ Jmp_ReStart:
                 PP1NextToCheckFlowSensor = False
             End If
 
-        ElseIf (Not bIsNeedleUp) And (Not bIsBond) Then
+        ElseIf (Not bIsPickHeadWithDie) And (Not bIsPlaceHeadWithDie) Then
 
             mPPTable.StartPickPlace(PickHead, bDontCarePickMove, False, _aaRd_IsNeedleUp, _aaRd_IsBond)
             _aaRd_IsDataCanTransform = True
@@ -467,7 +467,7 @@ Jmp_ReStart:
 
             PP1NextToCheckFlowSensor = False
             PP2NextToCheckFlowSensor = False
-        ElseIf (bIsNeedleUp) And (bIsBond = True) Then
+        ElseIf (bIsPickHeadWithDie) And (bIsPlaceHeadWithDie = True) Then
 
             mPPTable.StartPickPlace(PickHead, bDontCarePickMove, True, _aaRd_IsNeedleUp, _aaRd_IsBond)
             _aaRd_IsDataCanTransform = True
@@ -507,7 +507,7 @@ Jmp_ReStart:
                 PP2NextToCheckFlowSensor = True
                 PP1NextToCheckFlowSensor = False
             End If
-        ElseIf (bIsNeedleUp) And (Not bIsBond) Then
+        ElseIf (bIsPickHeadWithDie) And (Not bIsPlaceHeadWithDie) Then
 
             mPPTable.StartPickPlace(PickHead, bDontCarePickMove, False, _aaRd_IsNeedleUp, _aaRd_IsBond)
 

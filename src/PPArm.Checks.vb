@@ -22,7 +22,7 @@ Partial Public Class PPArm
     ''' Returns True when the cylinder and air pressure are fine and False on a fault, so callers
     ''' treat False as "stop". Each fault shows its own message before returning.
     ''' </summary>
-    Private Function IsCylinderError(ByVal Cylinder As Cylinder) As Boolean
+    Private Function IsCylinderReady(ByVal Cylinder As Cylinder) As Boolean
 
         ' The cylinder is only checked once the system is homed. Before homing, only the air
         ' pressure below decides the result.
@@ -53,7 +53,7 @@ Partial Public Class PPArm
     ''' Returns True when the axis may move and False otherwise. The checks stop at the first
     ''' failure, so only one message is shown even if several conditions are bad.
     ''' </summary>
-    Private Function IsMotorError(ByVal Motor As Motor) As Boolean
+    Private Function IsMotorReady(ByVal Motor As Motor) As Boolean
 
         ' Emergency stop is checked first because it also clears the home flag. Every later move
         ' then needs a fresh homing, even after the stop is released.
@@ -83,14 +83,14 @@ Partial Public Class PPArm
     Private Function IsSystemReady(ByVal IsPassCheckHomeFlag As Boolean _
                                    ) As Boolean
 
-        ' Starts True and is only ever set False. Adding a check means adding another "mFlag =
+        ' Starts True and is only ever set False. Adding a check means adding another "IsReady =
         ' False" branch.
-        Dim mFlag As Boolean = True
+        Dim IsReady As Boolean = True
 
         If IsPassCheckHomeFlag = False Then 'Hey!!! Please don't remove these two line. Cause of Check Home!
             If aaRd_Status_System_Home = False Then
                 ShowMessageString(My.Resources.Resources.Err_MsgString_E601, "IsSystemReady")
-                mFlag = False
+                IsReady = False
             End If
             'Began 檢查軸回Home中
             Select Case PParmhardware.PPX.IsGoHomeReady
@@ -99,40 +99,40 @@ Partial Public Class PPArm
                 ' unchanged.
                 Case e_MotorHomeStatus.NoReady
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E738.Replace("PP X", mPPTable.PPX_Name), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
                 ' On a homing error the axis error code is appended as an integer so it can be
                 ' looked up.
                 Case e_MotorHomeStatus.ReadyError
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E738.Replace("PP X", mPPTable.PPX_Name) & _
                                       " ErrorCode = " & CInt(PParmhardware.PPX.HomeErrorCode), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
             End Select
             Select Case PParmhardware.PPY.IsGoHomeReady
                 Case e_MotorHomeStatus.NoReady
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E739.Replace("PP Y", mPPTable.PPY_Name), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
                 Case e_MotorHomeStatus.ReadyError
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E739.Replace("PP Y", mPPTable.PPY_Name) & _
                                       " ErrorCode = " & CInt(PParmhardware.PPY.HomeErrorCode), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
             End Select
             Select Case PParmhardware.PPZ1.IsGoHomeReady
                 Case e_MotorHomeStatus.NoReady
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E740.Replace("PP Z1", mPPTable.PPZ1_Name), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
                 Case e_MotorHomeStatus.ReadyError
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E740.Replace("PP Z1", mPPTable.PPZ1_Name) & _
                                       " ErrorCode = " & CInt(PParmhardware.PPZ1.HomeErrorCode), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
             End Select
             Select Case PParmhardware.PPZ2.IsGoHomeReady
                 Case e_MotorHomeStatus.NoReady
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E741.Replace("PP Z2", mPPTable.PPZ2_Name), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
                 Case e_MotorHomeStatus.ReadyError
                     ShowMessageString(My.Resources.Resources.Err_MsgString_E741.Replace("PP Z2", mPPTable.PPZ2_Name) & _
                                       " ErrorCode = " & CInt(PParmhardware.PPZ2.HomeErrorCode), "IsSystemReady")
-                    mFlag = False
+                    IsReady = False
             End Select
         End If
 
@@ -140,13 +140,13 @@ Partial Public Class PPArm
         ' tests. Passing True never bypasses these safety inputs.
         If PParmhardware.EMSSTOP.CheckSensorNormal = e_ActNorMode.Close Then
             ShowMessageString(My.Resources.Resources.Err_MsgString_E606, "IsSystemReady")
-            ' As in IsMotorError, an emergency stop forces a new homing.
+            ' As in IsMotorReady, an emergency stop forces a new homing.
             aaRd_Status_System_Home = False
-            mFlag = False
+            IsReady = False
         End If
         If PParmhardware.PressureOK.CheckSensorActive = e_ActNorMode.Open Then
             ShowMessageString(My.Resources.Resources.Err_MsgString_E607, "IsSystemReady")
-            mFlag = False
+            IsReady = False
         End If
 
         '檢查馬達有沒有ALarm
@@ -154,29 +154,29 @@ Partial Public Class PPArm
             ' A motor alarm reuses the same message as the homing failure for that axis, so the
             ' text alone does not tell the two causes apart.
             ShowMessageString(My.Resources.Resources.Err_MsgString_E738.Replace("PP X", mPPTable.PPX_Name), "IsSystemReady")
-            mFlag = False
+            IsReady = False
         End If
         If PParmhardware.PPY.GetMotorStatus.IsALM Then
             ShowMessageString(My.Resources.Resources.Err_MsgString_E739.Replace("PP Y", mPPTable.PPY_Name), "IsSystemReady")
-            mFlag = False
+            IsReady = False
         End If
         If PParmhardware.PPZ1.GetMotorStatus.IsALM Then
             ShowMessageString(My.Resources.Resources.Err_MsgString_E740.Replace("PP Z1", mPPTable.PPZ1_Name), "IsSystemReady")
-            mFlag = False
+            IsReady = False
         End If
         If PParmhardware.PPZ2.GetMotorStatus.IsALM Then
             ShowMessageString(My.Resources.Resources.Err_MsgString_E741.Replace("PP Z2", mPPTable.PPZ2_Name), "IsSystemReady")
-            mFlag = False
+            IsReady = False
         End If
 
         ' Only the failure case writes the system status. A successful check leaves
         ' aaRd_Status_System_Ready unchanged, so a previous eError stays until other code sets
         ' Ready.
-        If mFlag = False Then
+        If IsReady = False Then
             aaRd_Status_System_Ready = e_SystemStatus.eError
         End If
 
-        Return mFlag
+        Return IsReady
 
     End Function
 

@@ -30,7 +30,7 @@ Partial Public Class PPArm
         ''Change the cycle time menu for Cycle time
         Dim IsGoodStatus As Boolean = False
         Dim IsBadStatus As Boolean = False
-        Dim IsNotHit As Boolean = False
+        Dim IsHit As Boolean = False
 
         ' Every time check in this cycle, including the both-fail wait, is measured from the cycle
         ' start stamp taken here, not from the moment this sub is entered.
@@ -40,7 +40,7 @@ Partial Public Class PPArm
         ' The rotate step yields four outcomes. Not bad and hit means full success. Not bad and
         ' not hit means the other head's pick is checked. Bad and hit means this head's place
         ' failed. Bad and not hit means both failed.
-        mPPTable.PickandPlace_01_Rotate(NowPickHeadID, ActionStartTime, IsBadStatus, IsNotHit)
+        mPPTable.PickandPlace_01_Rotate(NowPickHeadID, ActionStartTime, IsBadStatus, IsHit)
 
         ' Both status flags start every cycle as True. Only the failure branches clear them and
         ' record which head failed.
@@ -48,7 +48,7 @@ Partial Public Class PPArm
         _aaRd_PP_CanPlaceDie_Status = True
 
         '@@@@@Rotate success action@@@@@
-        If (IsBadStatus = False And IsNotHit = True) Then
+        If (IsBadStatus = False And IsHit = True) Then
             IsGoodStatus = True
             '==============Step5 stage3 go second to do 1.Go target XY
             '==========================================================
@@ -107,7 +107,7 @@ Partial Public Class PPArm
                 End If
                 PP1NextToCheckFlowSensor = True
             End If
-        ElseIf (IsBadStatus = False And IsNotHit = False) Then
+        ElseIf (IsBadStatus = False And IsHit = False) Then
             '@@@@@Rotate action fail, can not hit the table
             '@@@@@So the Pick Position 1 is good@@@@@
             IsGoodStatus = True
@@ -185,7 +185,7 @@ Partial Public Class PPArm
                 End If
                 PP1NextToCheckFlowSensor = False
             End If
-        ElseIf (IsBadStatus = True And IsNotHit = True) Then
+        ElseIf (IsBadStatus = True And IsHit = True) Then
 
             IsGoodStatus = False
             '@@@@@Rotate Fail@@@@@
@@ -248,7 +248,7 @@ Partial Public Class PPArm
                 PP1NextToCheckFlowSensor = True
                 PP2NextToCheckFlowSensor = False
             End If
-        ElseIf (IsBadStatus = True And IsNotHit = False) Then
+        ElseIf (IsBadStatus = True And IsHit = False) Then
             '@@@@@Both Fail@@@@@
             'Given all waiting time for Pick and Place is finished
             '@@@@@@@Head ID1 pick failed go to pick return point 2
@@ -325,7 +325,7 @@ Partial Public Class PPArm
         ''Change the cycle time menu for Cycle time
         Dim IsGoodStatus As Boolean = False
         Dim IsBadStatus As Boolean = False
-        Dim IsNotHit As Boolean = False
+        Dim IsHit As Boolean = False
 
         ''add move flying motion
         mPPTable.aaRd_PPX_PickMoveValue = 200
@@ -337,13 +337,13 @@ Partial Public Class PPArm
 
         '@@@@@Rotate to bond position @@@@@
         mPPTable.aaRd_PPX_PickMoveValue = 400
-        mPPTable.PickandPlace_Rotate(NowPickHeadID, IsBadStatus, IsNotHit)
+        mPPTable.PickandPlace_Rotate(NowPickHeadID, IsBadStatus, IsHit)
 
         _aaRd_PP_CanPickDie_Status = True '20141217
         _aaRd_PP_CanPlaceDie_Status = True
 
         '@@@@@Rotate success action@@@@@
-        If (IsBadStatus = False And IsNotHit = True) Then
+        If (IsBadStatus = False And IsHit = True) Then
             IsGoodStatus = True
             '==============Step5 stage3 go second to do 1.Go target XY
             '==========================================================
@@ -397,7 +397,7 @@ Partial Public Class PPArm
                 End If
                 PP1NextToCheckFlowSensor = True
             End If
-        ElseIf (IsBadStatus = False And IsNotHit = False) Then
+        ElseIf (IsBadStatus = False And IsHit = False) Then
             '@@@@@Rotate action fail, can not hit the table
             '@@@@@So the Pick Position 1 is good@@@@@
             IsGoodStatus = True
@@ -468,7 +468,7 @@ Partial Public Class PPArm
                 End If
                 PP1NextToCheckFlowSensor = False
             End If
-        ElseIf (IsBadStatus = True And IsNotHit = True) Then
+        ElseIf (IsBadStatus = True And IsHit = True) Then
             IsGoodStatus = False
             '@@@@@Rotate Fail@@@@@
             '@@@@@Pick Position 2 is OK
@@ -525,7 +525,7 @@ Partial Public Class PPArm
                 PP1NextToCheckFlowSensor = True
                 PP2NextToCheckFlowSensor = False
             End If
-        ElseIf (IsBadStatus = True And IsNotHit = False) Then
+        ElseIf (IsBadStatus = True And IsHit = False) Then
             '@@@@@Both Fail@@@@@
             '@@@@@@@Head ID1 pick failed go to pick return point 2
             '@@@@@@so the NowPick table pick fail case is the OtherID
@@ -592,7 +592,7 @@ Partial Public Class PPArm
         End If
 
         '-------------------------------------------
-        If Not (IsBadStatus = True And IsNotHit = False) Then
+        If Not (IsBadStatus = True And IsHit = False) Then
             ' Cycle time is not measured on a both-fail cycle and the start stamp is kept, so the
             ' next measured cycle also includes the failed one. For example, a start at 1000 ms
             ' and now at 1350 ms gives CycleTime 350, and the start moves to 1350.
@@ -738,13 +738,13 @@ Partial Public Class PPArm
     ''' For example, a pitch of 2.0 moves +1.0 then -1.0, with StopDelayTimeMs after each stop.
     ''' </summary>
     Private Sub PPArmVibration(ByVal WorkHead As e_PPArmHeadNum, ByVal OffsetPitch As Double, ByVal TotalTimeSec As Integer, ByVal StopDelayTimeMs As Integer)
-        Dim aaDelayTime As New QueryPerformanceTimer
-        Dim StartTime As Double = aaDelayTime.GetRealTimerInSec
+        Dim VibrationTimer As New QueryPerformanceTimer
+        Dim StartTime As Double = VibrationTimer.GetRealTimerInSec
 
         Do
             mPPTable.SUB_PPXRotate_n_GoOffset_n_WaitStop(WorkHead, OffsetPitch / 2, StopDelayTimeMs)
             mPPTable.SUB_PPXRotate_n_GoOffset_n_WaitStop(WorkHead, -OffsetPitch / 2, StopDelayTimeMs)
-        Loop While aaDelayTime.GetRealTimerInSec - StartTime < TotalTimeSec
+        Loop While VibrationTimer.GetRealTimerInSec - StartTime < TotalTimeSec
 
         aaRd_Status_System_Ready = e_SystemStatus.Ready
     End Sub

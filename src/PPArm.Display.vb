@@ -120,10 +120,10 @@ Partial Public Class PPArm
 #Region "Set Message"
     Public Sub ShowMessageString(ByVal MessageName As String, ByVal FunctionName As String)
         ' Calls from other threads are queued to the UI thread with BeginInvoke and return at
-        ' once. The message is applied later, and its handle is kept in mShowMessageString.
+        ' once. The message is applied later, and its handle is kept in mShowMessageAsyncResult.
         If aaWt_PPArmMessage.InvokeRequired Then
-            Dim LoadInvoke As New ShowMessageStringDelegate(AddressOf ShowMessageString)
-            mShowMessageString = aaWt_PPArmMessage.BeginInvoke(LoadInvoke, MessageName, FunctionName)
+            Dim d As New ShowMessageStringDelegate(AddressOf ShowMessageString)
+            mShowMessageAsyncResult = aaWt_PPArmMessage.BeginInvoke(d, MessageName, FunctionName)
         Else
             ' Once the label is red, no later message is shown or logged. Once it is yellow, only
             ' messages containing "[E" get through. White is the only state that accepts every

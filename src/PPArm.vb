@@ -182,11 +182,11 @@ Partial Public Class PPArm
     ''' </summary>
     Private mHomeAsyncResult As IAsyncResult
 #End Region
-    Private mShowMessageString As IAsyncResult
+    Private mShowMessageAsyncResult As IAsyncResult
     ''' <summary>
     ''' This Boolean starts False when the form is created.
     ''' </summary>
-    Private mCancelButton As Boolean
+    Private mSavedControlBox As Boolean
 #End Region
 
 
