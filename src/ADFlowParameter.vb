@@ -23,28 +23,28 @@ Public Class ADFlowParameter
             End If
         End If
 
-        Dim obj As ADFlowParameter = ST.FileXml.LoadDataFromFile(ADFlowFileName, GetType(ADFlowParameter), Nothing)
-        If obj Is Nothing Then
+        Dim Loaded As ADFlowParameter = ST.FileXml.LoadDataFromFile(ADFlowFileName, GetType(ADFlowParameter), Nothing)
+        If Loaded Is Nothing Then
             LoadMessage.Add("Load Data Fail")
             Return False
         Else
             ' Values are copied one by one, so any new saved member must be added here or it will
             ' not load.
-            IsUse = obj.IsUse
+            IsUse = Loaded.IsUse
 
-            PP1ReadValue = obj.PP1ReadValue
-            PP2ReadValue = obj.PP2ReadValue
+            PP1ReadValue = Loaded.PP1ReadValue
+            PP2ReadValue = Loaded.PP2ReadValue
 
             ' These go through the property setters, so values from the file are clamped to
             ' 0..100.
-            PickScale = obj.PickScale
-            PlaceScale = obj.PlaceScale
-            CleanScale = obj.CleanScale
-            MessureScale = obj.MessureScale
-            PlaceCupScale = obj.PlaceCupScale
+            PickScale = Loaded.PickScale
+            PlaceScale = Loaded.PlaceScale
+            CleanScale = Loaded.CleanScale
+            MessureScale = Loaded.MessureScale
+            PlaceCupScale = Loaded.PlaceCupScale
 
-            MaxCupLevel = obj.MaxCupLevel
-            MinCupLevel = obj.MinCupLevel
+            MaxCupLevel = Loaded.MaxCupLevel
+            MinCupLevel = Loaded.MinCupLevel
 
             LoadMessage.Add("Load Data Success")
             Return True
@@ -108,15 +108,15 @@ Public Class ADFlowParameter
         End Set
     End Property
 
-    Private _PlaceCupLevel As Integer = 50
+    Private _PlaceCupScale As Integer = 50
     Public Property PlaceCupScale() As Integer
         Get
-            Return _PlaceCupLevel
+            Return _PlaceCupScale
         End Get
         Set(ByVal value As Integer)
             If value < 0 Then value = 0
             If value > 100 Then value = 100
-            _PlaceCupLevel = value
+            _PlaceCupScale = value
         End Set
     End Property
     ''' <summary>
@@ -154,13 +154,13 @@ Public Class ADFlowOffset
             SaveDataToFile()
         End If
 
-        Dim obj As ADFlowOffset = ST.FileXml.LoadDataFromFile(ADFlowFileName, GetType(ADFlowOffset), Nothing)
-        If obj Is Nothing Then
+        Dim Loaded As ADFlowOffset = ST.FileXml.LoadDataFromFile(ADFlowFileName, GetType(ADFlowOffset), Nothing)
+        If Loaded Is Nothing Then
             LoadMessage.Add("Load Data Fail")
             Return False
         Else
-            PP1Offset = obj.PP1Offset
-            PP2Offset = obj.PP2Offset
+            PP1Offset = Loaded.PP1Offset
+            PP2Offset = Loaded.PP2Offset
 
 
             LoadMessage.Add("Load Data Success")

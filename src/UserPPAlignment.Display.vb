@@ -15,12 +15,12 @@ Partial Public Class UserPPAlignment
     ''' messages from both. The result is True only when both loads succeed.
     ''' </summary>
     Public Function LoadDataFromFile(ByRef LoadMessage As List(Of String)) As Boolean
-        Dim flag As Boolean = True
+        Dim AllLoaded As Boolean = True
 
         ' This is a plain If, not AndAlso, so a failure here does not skip the habit load below.
-        If (Not _PPparameter.aaRd_PPArmPos.LoadDataFromFile(LoadMessage)) Then flag = False
-        If (Not _PPparameter.aaRd_PPArmHabit.LoadDataFromFile(LoadMessage)) Then flag = False
-        LoadDataFromFile = flag
+        If (Not _PPparameter.aaRd_PPArmPos.LoadDataFromFile(LoadMessage)) Then AllLoaded = False
+        If (Not _PPparameter.aaRd_PPArmHabit.LoadDataFromFile(LoadMessage)) Then AllLoaded = False
+        LoadDataFromFile = AllLoaded
 
     End Function
 
@@ -147,7 +147,6 @@ Partial Public Class UserPPAlignment
     ''' status other than GoOn or GoOFF lights the NoGo button.
     ''' </summary>
     Public Sub RefreshStatus()
-        Dim val As Double
 
         btnPP2VacuumOn.BackColor = System.Drawing.Color.Lavender : btnPP2VacuumOff.BackColor = System.Drawing.Color.Lavender : btnPP2VacuumNoGo.BackColor = System.Drawing.Color.Lavender
         If PParmhardware.PP2Vacuum.GoStatus = IODriver.e_IOStatusMode.GoOn Then
@@ -194,28 +193,21 @@ Partial Public Class UserPPAlignment
                 ' On this model the heads can swap roles. When the current pick head is not PP1,
                 ' PPZ2 is shown as the pick position and PPZ1 as the place position.
                 If mPickSystem.HeadId <> Global.PPparameter.PPClass.ePPArm.PP1 Then
-                    val = PParmhardware.PPZ2.CommandPosition
-                    Me.labPickPos.Text = Format(val, "0000")
-                    val = PParmhardware.PPZ1.CommandPosition
-                    Me.labPlacePos.Text = Format(val, "0000")
+                    Me.labPickPos.Text = Format(PParmhardware.PPZ2.CommandPosition, "0000")
+                    Me.labPlacePos.Text = Format(PParmhardware.PPZ1.CommandPosition, "0000")
                 Else
-                    val = PParmhardware.PPZ1.CommandPosition
-                    Me.labPickPos.Text = Format(val, "0000")
-                    val = PParmhardware.PPZ2.CommandPosition
-                    Me.labPlacePos.Text = Format(val, "0000")
+                    Me.labPickPos.Text = Format(PParmhardware.PPZ1.CommandPosition, "0000")
+                    Me.labPlacePos.Text = Format(PParmhardware.PPZ2.CommandPosition, "0000")
                 End If
 
             ' On these models PPZ1 is always shown as the pick head and PPZ2 as the place head.
             Case ShareVariable.e_MachineModel.ZSM200B, ShareVariable.e_MachineModel.ZSM1B, ShareVariable.e_MachineModel.AttachingMachineCameraLink, ShareVariable.e_MachineModel.AttachingMachine, ShareVariable.e_MachineModel.ZSM100B, _
                  ShareVariable.e_MachineModel.ZSM300B, ShareVariable.e_MachineModel.ZSM200S, ShareVariable.e_MachineModel.AttachingMachineCQFP
-                val = PParmhardware.PPZ1.CommandPosition
-                Me.labPickPos.Text = Format(val, "0000")
-                val = PParmhardware.PPZ2.CommandPosition
-                Me.labPlacePos.Text = Format(val, "0000")
+                Me.labPickPos.Text = Format(PParmhardware.PPZ1.CommandPosition, "0000")
+                Me.labPlacePos.Text = Format(PParmhardware.PPZ2.CommandPosition, "0000")
         End Select
 
-        val = PParmhardware.Needle.CommandPosition
-        Me.labNeedlePos.Text = Format(val, "0000")
+        Me.labNeedlePos.Text = Format(PParmhardware.Needle.CommandPosition, "0000")
     End Sub
     Private Sub RefreshTextBox()
         Dim PPOffset As PPparameter.PP_Offset = _PPparameter.aaRd_PPArmOffset

@@ -117,11 +117,11 @@ Partial Public Class UserPPAlignment
 
         End Sub
         Private Sub btnPlaceMeasure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlaceMeasure.Click
-            Dim tmpPosOk As Boolean = True
+            Dim RunSucceed As Boolean = True
             If OffsetdataisCorrect = True Then
                 ' Calib_PlaceHeight takes the place head itself. Nothing is measured and no message
                 ' appears unless OffsetdataisCorrect has been set.
-                mPPTable.Calib_PlaceHeight(HeadId, True, False, tmpPosOk)
+                mPPTable.Calib_PlaceHeight(HeadId, True, False, RunSucceed)
             End If
         End Sub
 

@@ -178,7 +178,7 @@ Partial Public Class frmADFlow
             tNowValue = tNowValue - mADFlowOffset.PP1Offset
             ' A zero reference means no reference was ever captured. No threshold is written and
             ' only a log entry is made.
-            If CInt(mADFlowParameter.PP1ReadValue) <> 0 Then
+            If mADFlowParameter.PP1ReadValue <> 0 Then
                 ' The new reading replaces the reference only when it lies within
                 ' MinCupLevel..MaxCupLevel. Otherwise the controller keeps its old thresholds.
                 If (tNowValue >= mADFlowParameter.MinCupLevel) AndAlso (tNowValue <= mADFlowParameter.MaxCupLevel) Then
@@ -211,7 +211,7 @@ Partial Public Class frmADFlow
                 _ChangeCupCount2 = 0
             End If
             tNowValue = tNowValue - mADFlowOffset.PP2Offset
-            If CInt(mADFlowParameter.PP2ReadValue) <> 0 Then
+            If mADFlowParameter.PP2ReadValue <> 0 Then
                 If (tNowValue >= mADFlowParameter.MinCupLevel) AndAlso (tNowValue <= mADFlowParameter.MaxCupLevel) Then
                     mADFlowParameter.PP2ReadValue = tNowValue
                     tPick = CInt(mADFlowParameter.PP2ReadValue * mADFlowParameter.PickScale / 100) + mADFlowOffset.PP2Offset
@@ -726,8 +726,8 @@ Partial Public Class frmADFlow
         btnPP2GoSpace.Enabled = False
         btnPP1GoSpace.BackColor = Color.Yellow
         ' RaiseEvent runs the handlers synchronously, so both buttons stay disabled until the move
-        ' returns. Here 0 means PP1 and 1 means PP2.
-        RaiseEvent PPGoSpace(0)
+        ' returns.
+        RaiseEvent PPGoSpace(e_PPArmHeadNum.PP1)
         btnPP1GoSpace.BackColor = Color.Transparent
         btnPP1GoSpace.Enabled = True
         btnPP2GoSpace.Enabled = True
@@ -737,7 +737,7 @@ Partial Public Class frmADFlow
         btnPP1GoSpace.Enabled = False
         btnPP2GoSpace.Enabled = False
         btnPP2GoSpace.BackColor = Color.Yellow
-        RaiseEvent PPGoSpace(1)
+        RaiseEvent PPGoSpace(e_PPArmHeadNum.PP2)
         btnPP2GoSpace.BackColor = Color.Transparent
         btnPP1GoSpace.Enabled = True
         btnPP2GoSpace.Enabled = True
@@ -764,8 +764,7 @@ Partial Public Class frmADFlow
         Dim tErrList As New List(Of String)
         If LoadDataFormFile(tErrList) = False Then
             If tErrList.Count > 0 Then
-                Dim tmpString() As String = tErrList.ToArray
-                Global.MessageBox.Msgbox.ShowDialog(Join(tmpString, vbCrLf), Global.MessageBox.Msgbox.e_Style.OKOnly, Global.MessageBox.Msgbox.e_Graphic.Information, "")
+                Global.MessageBox.Msgbox.ShowDialog(Join(tErrList.ToArray, vbCrLf), Global.MessageBox.Msgbox.e_Style.OKOnly, Global.MessageBox.Msgbox.e_Graphic.Information, "")
             End If
         End If
         ' Setting the numeric boxes fires their ValueChanged handlers, which may rewrite
