@@ -2840,12 +2840,12 @@ Public Class PPTable
     Dim PPXRunValue As Integer = 0
     aaRd_PPX_PickMoveValue = 200
 
-    Dim PPZPosition As Double, PPXDistance As Double
+    Dim PPZPosition As Double, OverWaitMs As Double
     Dim NowPickPPZPosition As PPparameter.PPArmPos.PPpos, NowPlacePPZPosition As PPparameter.PPArmPos.PPpos
     Dim WaitUpPPZPosition As PPparameter.PPArmPos.PPpos, WaitDownPPZPosition As PPparameter.PPArmPos.PPpos
     Dim NowPickPPZMotor As e_PPMotorID, NowPlacePPZMotor As e_PPMotorID
     Dim WaitUpPPZMotor As e_PPMotorID, WaitDownPPZMotor As e_PPMotorID
-    Dim GoTargetPosition As Double
+    Dim ClearDistance As Double
     Dim NowTime As Double
     Dim WaitLoopCount As Integer
 
@@ -2905,16 +2905,16 @@ Public Class PPTable
     ' The head that must rise has to clear the larger of (safe + h22) and (safe + die height),
     ' plus the gap between its ZPickDie and its touch position. Example: safe 300, h22 500, die
     ' 200, gap 50 → 800 > 500, so 850.
-    GoTargetPosition = mfrmPPParameter.aaRd_PPArmOffset.SafeHeight + mfrmPPParameter.aaRd_PPArmOffset.h22_NeedleGoUpOffset
+    ClearDistance = mfrmPPParameter.aaRd_PPArmOffset.SafeHeight + mfrmPPParameter.aaRd_PPArmOffset.h22_NeedleGoUpOffset
 
     Dim GoSafeTouchDieHeight As Double
     GoSafeTouchDieHeight = mfrmPPParameter.aaRd_PPArmOffset.SafeHeight + aaWt_CustomProductParameter.DieHeight
-    Dim ZTouchDieDiffμm As Double
-    ZTouchDieDiffμm = Math.Abs(WaitUpPPZPosition.ZPickDie - WaitUpPPZPosition.PickTouchDiePos_µm)
-    If GoTargetPosition > GoSafeTouchDieHeight Then
-      GoTargetPosition += ZTouchDieDiffμm
+    Dim ZTouchDieDiff_µm As Double
+    ZTouchDieDiff_µm = Math.Abs(WaitUpPPZPosition.ZPickDie - WaitUpPPZPosition.PickTouchDiePos_µm)
+    If ClearDistance > GoSafeTouchDieHeight Then
+      ClearDistance += ZTouchDieDiff_µm
     Else
-      GoTargetPosition = GoSafeTouchDieHeight + ZTouchDieDiffμm
+      ClearDistance = GoSafeTouchDieHeight + ZTouchDieDiff_µm
     End If
 
     WaitLoopCount = 0
@@ -2929,13 +2929,13 @@ Public Class PPTable
       Else
         WaitLoopCount += 1
       End If
-    Loop While Math.Abs(PPZPosition - WaitUpPPZPosition.ZPickDie) < GoTargetPosition AndAlso (Timer.GetRealTimerInMs - NowTime <= 100 OrElse Not IsTableStop(WaitUpPPZMotor))
+    Loop While Math.Abs(PPZPosition - WaitUpPPZPosition.ZPickDie) < ClearDistance AndAlso (Timer.GetRealTimerInMs - NowTime <= 100 OrElse Not IsTableStop(WaitUpPPZMotor))
 
     aaRd_PPX_PickMoveValue = 400
 
     ' The head that must descend only has to be die height + safe height away from its place touch
     ' position.
-    GoTargetPosition = mfrmPPParameter.aaRd_PPArmOffset.SafeHeight + aaWt_CustomProductParameter.DieHeight
+    ClearDistance = mfrmPPParameter.aaRd_PPArmOffset.SafeHeight + aaWt_CustomProductParameter.DieHeight
 
     WaitLoopCount = 0
     Do
@@ -2946,7 +2946,7 @@ Public Class PPTable
       Else
         WaitLoopCount += 1
       End If
-    Loop While Math.Abs(PPZPosition - WaitDownPPZPosition.PlaceTouchDiePos_µm) < GoTargetPosition AndAlso (Timer.GetRealTimerInMs - NowTime <= 100 OrElse Not IsTableStop(WaitDownPPZMotor))
+    Loop While Math.Abs(PPZPosition - WaitDownPPZPosition.PlaceTouchDiePos_µm) < ClearDistance AndAlso (Timer.GetRealTimerInMs - NowTime <= 100 OrElse Not IsTableStop(WaitDownPPZMotor))
 
     aaRd_PPX_PickMoveValue = 500
 
@@ -2973,9 +2973,9 @@ Public Class PPTable
     ' PPX starts only after PPX_Wait_WaferGo_X + WaferDelayTime1 ms have passed since the cycle
     ' start.
     Do
-      PPXDistance = Timer.GetRealTimerInMs - CycleStartTime - (aaWt_AutoRun_WaittingTime.PPX_Wait_WaferGo_X + aaWt_AutoRun_WaittingTime.WaferDelayTime1)
-      If PPXDistance < 0 Then
-        If PPXDistance < -2 Then
+      OverWaitMs = Timer.GetRealTimerInMs - CycleStartTime - (aaWt_AutoRun_WaittingTime.PPX_Wait_WaferGo_X + aaWt_AutoRun_WaittingTime.WaferDelayTime1)
+      If OverWaitMs < 0 Then
+        If OverWaitMs < -2 Then
           Thread.CurrentThread.Join(1)
         End If
       Else
@@ -3008,9 +3008,9 @@ Public Class PPTable
     aaRd_PPX_PickMoveValue = 1000
 
     Do
-      PPXDistance = Timer.GetRealTimerInMs - CycleStartTime - (aaWt_AutoRun_WaittingTime.PPZPickGoDown_Wait_PPX_Y + 2)
-      If PPXDistance < 0 Then
-        If PPXDistance < -2 Then
+      OverWaitMs = Timer.GetRealTimerInMs - CycleStartTime - (aaWt_AutoRun_WaittingTime.PPZPickGoDown_Wait_PPX_Y + 2)
+      If OverWaitMs < 0 Then
+        If OverWaitMs < -2 Then
           Thread.CurrentThread.Join(1)
         End If
       Else
@@ -3050,9 +3050,9 @@ Public Class PPTable
 
     aaRd_PPX_PickMoveValue = 1200
     Do
-      PPXDistance = Timer.GetRealTimerInMs - CycleStartTime - (aaWt_AutoRun_WaittingTime.PPZPickGoDown_Wait_PPX_Y + 2)
-      If PPXDistance < 0 Then
-        If PPXDistance < -2 Then
+      OverWaitMs = Timer.GetRealTimerInMs - CycleStartTime - (aaWt_AutoRun_WaittingTime.PPZPickGoDown_Wait_PPX_Y + 2)
+      If OverWaitMs < 0 Then
+        If OverWaitMs < -2 Then
           Thread.CurrentThread.Join(1)
         End If
       Else
@@ -3262,10 +3262,10 @@ Public Class PPTable
     End If
 
 
-    Dim NeedleUpDIstance As Double
+    Dim PPZCanGoNeedlePosition As Double
     If IsDoNeedleUp Then
-      NeedleUpDIstance = mfrmPPParameter.aaRd_PPArmPos.NZTouchPos_µm + mfrmPPParameter.aaRd_PPArmOffset.h11_PickDieOffset
-      PPZ_UseNeedleSameSpeedTableGo(NowPickPPZMotor, NeedleUpDIstance, mfrmPPParameter.aaRd_PPArmPos.NZGoUpPos, NowPickPPZPosition.ZGoUpForNeedle)
+      PPZCanGoNeedlePosition = mfrmPPParameter.aaRd_PPArmPos.NZTouchPos_µm + mfrmPPParameter.aaRd_PPArmOffset.h11_PickDieOffset
+      PPZ_UseNeedleSameSpeedTableGo(NowPickPPZMotor, PPZCanGoNeedlePosition, mfrmPPParameter.aaRd_PPArmPos.NZGoUpPos, NowPickPPZPosition.ZGoUpForNeedle)
       AddNeedleHeight_n_Count()
 
       aaa_WaitTableStop(e_PPMotorID.NeedleZ)
